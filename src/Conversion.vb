@@ -1,0 +1,38 @@
+Namespace Global.Bticino.SoundConverter
+    ''' <summary>
+    ''' The sound converter as the ringtone step calls it: this project's FrmConvertWav under the
+    ''' converter's name. Show opens the form modally; GetResponse and GetValues hand back the
+    ''' file it produced.
+    ''' </summary>
+    Public Class Conversion
+        Public Property LogLevel() As Integer
+        Public Property TextID() As Integer
+        Public Property TempPath() As String = ""
+        Public Property InitialLang() As String = ""
+        Private mXmlData As String = ""
+        Private mFileOut As String = ""
+
+        Public Sub SetXmlData(ByVal xml As String)
+            mXmlData = xml
+        End Sub
+
+        Public Sub Show()
+            Using frm As New Global.TiAxoluteDisplay.FrmConvertWav
+                Global.TiAxoluteDisplay.SetRight2Left(frm)
+                frm.ShowDialog()
+                mFileOut = frm.FileOut
+            End Using
+        End Sub
+
+        Public Function GetResponse() As Global.BTicino.GUI.Plugins.Common.Response
+            If mFileOut <> "" Then Return Global.BTicino.GUI.Plugins.Common.Response.Ok
+            Return Global.BTicino.GUI.Plugins.Common.Response.Cancel
+        End Function
+
+        Public Function GetValues() As System.Collections.ArrayList
+            Dim values As New System.Collections.ArrayList
+            If mFileOut <> "" Then values.Add(mFileOut)
+            Return values
+        End Function
+    End Class
+End Namespace
