@@ -197,7 +197,7 @@ Partial Friend Class frmWizard
         End Select
     End Sub
 
-    Private Sub cmbCOMRings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbCOMRings.Click
+    Private Sub cmbCOMRings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbCOMRings.Click, cmbCOMRings.SelectedIndexChanged
         ' The selected item's data, not its text, becomes the port used for sending.
         glComPort = Compatibility.VB6.GetItemData(cmbCOMRings, cmbCOMRings.SelectedIndex)
     End Sub

@@ -62,7 +62,7 @@ Partial Friend Class frmWizard
 		
 	End Function
 	
-	Private Sub cmdUPL_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub cmdUPL_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdUPL.Click
 		
         Dim HTR As Integer
 		HTR = ACTUP
@@ -89,7 +89,7 @@ Partial Friend Class frmWizard
 		
 	End Sub
 	
-	Private Sub cmdFRW_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub cmdFRW_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdFRW.Click
 		
         UPDFRW()
 		
@@ -161,7 +161,7 @@ Partial Friend Class frmWizard
 		
 	End Sub
 	
-	Private Sub cmdNew_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub cmdNew_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdNew.Click
 		
         Dim RITOR As Integer
 

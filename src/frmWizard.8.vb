@@ -154,7 +154,7 @@ Partial Friend Class frmWizard
         ElseIf System.IO.File.Exists(glPathCOMMON_APPDATA & "\system\banner.jpg") Then
             TableLayoutPanel4.BackgroundImage = System.Drawing.Image.FromFile(glPathCOMMON_APPDATA & "\system\banner.jpg")
         Else
-            TableLayoutPanel4.Dispose()
+            TableLayoutPanel4.BackgroundImage.Dispose()
             TableLayoutPanel4.BackgroundImage = Nothing
         End If
 

@@ -1,0 +1,42 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>The start: the main window as My.MyApplication creates it, and the item XML check of its Load.</summary>
+Public Class StartTests
+
+    <Fact>
+    Public Sub Start_OpensTheWizardOnTheHomeStepWithTheShippedSkin()
+        Dim f As frmWizard = TiAxoluteDisplay.My.MyProject.Forms.frmWizard
+        Try
+            f.Show()
+            Application.DoEvents()
+            Assert.Equal(0, f.fraStep(0).Left)
+            Assert.True(f.fraStep(1).Left < 0)
+            Assert.StartsWith("TiAxoluteNighterAndWhiceStation", f.Text)
+            Assert.Equal("Open project", f.cmdOpen.Text)
+            Assert.Equal("default", f.ToolcmbSkin.Items(0).ToString())
+            Assert.False(f.cmdNav(2).Enabled)
+            Assert.True(TiAxoluteDisplay.My.MyApplication.glFirstLoad)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LoadXML_CheckMode_RefusesAMissingOrBrokenItemFile()
+        Dim keep As String = glPathCOMMON_APPDATA
+        Dim dir As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString)
+        Directory.CreateDirectory(Path.Combine(dir, "system"))
+        Try
+            Assert.Equal(1, modDatabase.LoadXML("", "", "", "", "", True, Nothing, True, Nothing, Nothing, Nothing))
+            glPathCOMMON_APPDATA = dir
+            Assert.Equal(0, modDatabase.LoadXML("", "", "", "", "", True, Nothing, True, Nothing, Nothing, Nothing))
+            File.WriteAllText(Path.Combine(dir, "system", "items.xml"), "<items><item id=""1"" type=""1""></items>")
+            Assert.Equal(0, modDatabase.LoadXML("", "", "", "", "", True, Nothing, True, Nothing, Nothing, Nothing))
+            File.WriteAllText(Path.Combine(dir, "system", "items.xml"), "<items><item id=""x"" type=""1"" /></items>")
+            Assert.Equal(0, modDatabase.LoadXML("", "", "", "", "", True, Nothing, True, Nothing, Nothing, Nothing))
+        Finally
+            glPathCOMMON_APPDATA = keep
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+End Class
