@@ -11,7 +11,7 @@ Partial Friend Class frmWizard
     ''' before or after the current one through SetStep, which rewrites the step it reaches;
     ''' Finish closes the wizard. Back from the ringtone steps' first step returns home.
     ''' </summary>
-    Private Sub cmdNav_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdNav.Click
+    Friend Sub cmdNav_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdNav.Click
         Dim nAltStep As Short
         Select Case cmdNav.GetIndex(eventSender)
             Case BTN_CANCEL, BTN_FINISH

@@ -41,6 +41,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private mFilling As Boolean
         Private mTable As DataGridView
         Private mEditOld As Object
+        Private Shared ReadOnly NoImage As New Bitmap(1, 1)
 
         Public Event CustomRowCellEdit As EventHandler(Of CustomRowCellEditEventArgs)
         Public Event CellValueChanging As EventHandler(Of CellValueChangedEventArgs)
@@ -246,10 +247,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 Next
                 lastKeys = keys
                 Dim r As New DataGridViewRow With {.Tag = handle}
-                r.CreateCells(mTable)
                 For i As Integer = 0 To mTable.Columns.Count - 1
-                    Dim col As GridColumn = CType(mTable.Columns(i).Tag, GridColumn)
-                    r.Cells(i) = MakeCell(handle, row, col, readOnlyView)
+                    r.Cells.Add(MakeCell(handle, row, CType(mTable.Columns(i).Tag, GridColumn), readOnlyView))
                 Next
                 mTable.Rows.Add(r)
             Next
@@ -279,20 +278,24 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim cell As DataGridViewCell
             If TypeOf item Is RepositoryItemLookUpEdit Then
                 Dim lookUp As RepositoryItemLookUpEdit = CType(item, RepositoryItemLookUpEdit)
-                Dim combo As New DataGridViewComboBoxCell With {.DataSource = lookUp.DataSource, .ValueMember = lookUp.ValueMember, .DisplayMember = lookUp.DisplayMember, .FlatStyle = FlatStyle.Flat}
+                Dim combo As New DataGridViewComboBoxCell With {.FlatStyle = FlatStyle.Flat, .Tag = lookUp}
                 Dim table As DataTable = TryCast(lookUp.DataSource, DataTable)
-                If value IsNot Nothing AndAlso table IsNot Nothing AndAlso table.Columns.Contains(lookUp.ValueMember) Then
-                    Try
-                        value = Convert.ChangeType(value, table.Columns(lookUp.ValueMember).DataType)
-                    Catch
-                    End Try
+                Dim shown As Object = value
+                If table IsNot Nothing AndAlso table.Columns.Contains(lookUp.ValueMember) AndAlso table.Columns.Contains(lookUp.DisplayMember) Then
+                    For Each dr As DataRow In table.Rows
+                        combo.Items.Add(CStr(dr(lookUp.DisplayMember)))
+                        If value IsNot Nothing AndAlso CStr(dr(lookUp.ValueMember)) = CStr(value) Then shown = CStr(dr(lookUp.DisplayMember))
+                    Next
                 End If
+                If shown IsNot Nothing AndAlso Not combo.Items.Contains(CStr(shown)) Then combo.Items.Add(CStr(shown))
+                value = If(shown Is Nothing, Nothing, CStr(shown))
                 cell = combo
             ElseIf TypeOf item Is RepositoryItemButtonEdit Then
                 cell = New ButtonEditCell With {.Item = CType(item, RepositoryItemButtonEdit)}
                 If CType(item, RepositoryItemButtonEdit).TextEditStyle <> TextEditStyles.Standard Then cell.ReadOnly = True
             ElseIf TypeOf item Is RepositoryItemPictureEdit OrElse TypeOf value Is Image Then
                 cell = New DataGridViewImageCell With {.ImageLayout = DataGridViewImageCellLayout.Zoom}
+                cell.Style.NullValue = NoImage
             Else
                 Dim text As New DataGridViewTextBoxCell
                 If TypeOf item Is RepositoryItemTextEdit AndAlso CType(item, RepositoryItemTextEdit).MaxLength > 0 Then text.MaxInputLength = CType(item, RepositoryItemTextEdit).MaxLength
@@ -358,6 +361,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim col As GridColumn = CType(mTable.Columns(e.ColumnIndex).Tag, GridColumn)
             Dim cell As DataGridViewCell = r.Cells(e.ColumnIndex)
             Dim value As Object = cell.Value
+            Dim lookUp As RepositoryItemLookUpEdit = TryCast(cell.Tag, RepositoryItemLookUpEdit)
+            If lookUp IsNot Nothing Then value = LookUpValue(lookUp, value)
             SetFocused(handle)
             Dim check As New BaseContainerValidateEditorEventArgs(value)
             RaiseEvent ValidatingEditor(Me, check)
@@ -384,6 +389,16 @@ Namespace DevExpress.XtraGrid.Views.Grid
             End If
             RaiseEvent CellValueChanged(Me, args)
         End Sub
+
+        ''' <summary>The ValueMember of the lookup row whose DisplayMember is shown.</summary>
+        Private Shared Function LookUpValue(ByVal lookUp As RepositoryItemLookUpEdit, ByVal shown As Object) As Object
+            Dim table As DataTable = TryCast(lookUp.DataSource, DataTable)
+            If table Is Nothing OrElse shown Is Nothing Then Return shown
+            For Each dr As DataRow In table.Rows
+                If CStr(dr(lookUp.DisplayMember)) = CStr(shown) Then Return dr(lookUp.ValueMember)
+            Next
+            Return shown
+        End Function
 
         Private Sub Table_RowPostPaint(ByVal sender As Object, ByVal e As DataGridViewRowPostPaintEventArgs)
             Dim r As DataGridViewRow = mTable.Rows(e.RowIndex)

@@ -1,0 +1,109 @@
+''' <summary>The page editor: placing, refusing, linking, editing and deleting items.</summary>
+Public Class EditorTests
+
+    <Fact>
+    Public Sub InsertItem_PlacesTheItemWithItsXmlDataAndSelectsIt()
+        Dim f As frmWizard = OpenRootPage()
+        Try
+            Assert.Equal("Setup", glMyPRJ.Pagine("0").Items("0§5").Descri)
+            Dim i As Item = Place(f, 0, 5)
+            Assert.True(i.IsPresent)
+            Assert.Equal(5, i.ItemID)
+            Assert.Equal(3, i.ItemType)
+            Assert.Equal("Services switch", i.Descri)
+            Assert.Equal("tile.gif", i.ItemBitmap)
+            Assert.Equal(1, i.EnumItem)
+            Assert.Equal("Services switch", i.MyProperties("DESCRI").Value)
+            Assert.Equal(1, i.MyProperties("NUMERO_SCENARIO").Value)
+            Assert.Equal(0, glItemSelect)
+            Assert.Equal("Services switch", f.lblDisplay.Text)
+            Assert.True(f.cmdNav(3).Enabled)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub InsertItem_RefusesWhatValidateInsertForbids()
+        Dim f As frmWizard = OpenRootPage()
+        Dim err As String = ""
+        Try
+            Place(f, 0, 11)
+            Assert.False(f.InsertItem(1, Offered(f, 11), err))
+            Assert.Equal(LoadResString(236), err)
+            Place(f, 1, 20)
+            Assert.False(f.InsertItem(2, Offered(f, 26), err))
+            Assert.Equal(LoadResString(545), err)
+            Assert.False(glMyPRJ.Pagine("0").Items("0§2").IsPresent)
+            Assert.False(f.InsertItem(5, Offered(f, 1), err))
+            Assert.Equal(44, glMyPRJ.Pagine("0").Items("0§5").ItemID)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PageLinkItem_CreatesItsPageWithTheParentChain_AndDeletingItRemovesIt()
+        Dim f As frmWizard = OpenRootPage()
+        Try
+            Dim link As Item = Place(f, 2, 17)
+            Dim page As Pagina = glMyPRJ.Pagine(CStr(link.PageLink))
+            Assert.NotNull(page)
+            Assert.Equal("17", page.ParentL1)
+            Assert.Equal("", page.ParentL2)
+            Assert.Equal(6, page.Items.Count)
+            Assert.Equal(17, f.getTypeItemFromPage(page.KEY))
+            Assert.Equal("1.3", f.GetMenuPageNum(page.KEY))
+            Dim key As String = page.KEY
+            GetType(frmWizard).GetMethod("DeleteItem", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, New Object() {link})
+            Assert.Null(glMyPRJ.Pagine(key))
+            Assert.False(link.IsPresent)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PropertyGrid_WritesEditsBackAndRefusesAnEmptyName()
+        Dim f As frmWizard = OpenRootPage()
+        Try
+            Dim i As Item = Place(f, 0, 5)
+            Dim props As DevExpress.XtraGrid.GridControl = Grid(f, "PRPProp")
+            EditProperty(props, "DESCRI", "Hall")
+            Assert.Equal("Hall", i.Descri)
+            Assert.Equal("Hall", i.MyProperties("DESCRI").Value)
+            Assert.Equal("Hall", f.lblDisplay.Text)
+            EditProperty(props, "DESCRI", "")
+            Assert.Equal("Hall", i.Descri)
+            Assert.Equal("Hall", i.MyProperties("DESCRI").Value)
+            EditProperty(props, "NUMERO_SCENARIO", "12")
+            Assert.Equal(12, CInt(i.MyProperties("NUMERO_SCENARIO").Value))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Sources_AddUpToFour_DeleteRenumbersTheRest()
+        Dim f As frmWizard = OpenRootPage()
+        Try
+            Dim i As Item = Place(f, 0, 20)
+            Assert.True(f.cmdAddsorgente.Visible)
+            For n As Integer = 2 To 4
+                f.cmdAddsorgente.PerformClick()
+                i.MyProperties("SORG_" & n & "_DESCRI").Value = "S" & n
+            Next
+            Assert.NotNull(i.MyProperties("SORG_4_INDEX"))
+            Dim props As DevExpress.XtraGrid.GridControl = Grid(f, "PRPProp")
+            f.SelectItem(0)
+            FocusProperty(props, "SORG_2_DESCRI")
+            f.cmdDeleteItem.PerformClick()
+            Assert.Null(i.MyProperties("SORG_4_DESCRI"))
+            Assert.Equal("S3", i.MyProperties("SORG_2_DESCRI").Value)
+            Assert.Equal("S4", i.MyProperties("SORG_3_DESCRI").Value)
+            Assert.Equal("Source 1", i.MyProperties("SORG_1_DESCRI").Value)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+End Class

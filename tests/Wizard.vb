@@ -1,0 +1,53 @@
+''' <summary>Opens the wizard on the root page of a new project, as New then Next do, without their message boxes.</summary>
+Module Wizard
+    Public Function OpenRootPage() As frmWizard
+        Dim f As New frmWizard
+        f.Show()
+        Application.DoEvents()
+        glMyPRJ = New Project With {.LANG_ID = "EN", .PACKAGE_ID = 1}
+        f.cmdNav_Click(f.cmdNav(3), EventArgs.Empty)
+        Return f
+    End Function
+
+    ''' <summary>The entry of the list of items for item id.</summary>
+    Public Function Offered(ByVal f As frmWizard, ByVal id As Integer) As ItemAvailable
+        For Each a As ItemAvailable In CType(f.PRPItem.DataSource, ArrayList)
+            If a.IDItem = id Then Return a
+        Next
+        Return Nothing
+    End Function
+
+    Public Function Place(ByVal f As frmWizard, ByVal slot As Integer, ByVal id As Integer) As Item
+        Dim err As String = ""
+        Assert.True(f.InsertItem(slot, Offered(f, id), err), err)
+        Return glMyPRJ.Pagine(glCurPag).Items(glCurPag & "§" & slot)
+    End Function
+
+    Public Function Grid(ByVal f As frmWizard, ByVal name As String) As DevExpress.XtraGrid.GridControl
+        Return CType(f.Controls.Find(name, True)(0), DevExpress.XtraGrid.GridControl)
+    End Function
+
+    ''' <summary>Types value into the value cell of the grid's row whose property KEY is key.</summary>
+    Public Sub EditProperty(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal key As String, ByVal value As Object)
+        Dim table As DataGridView = grid.Controls.OfType(Of DataGridView)().First()
+        Dim col As Integer = -1
+        For Each c As DataGridViewColumn In table.Columns
+            If CType(c.Tag, DevExpress.XtraGrid.Columns.GridColumn).FieldName = "Value" Then col = c.Index
+        Next
+        Dim view As DevExpress.XtraGrid.Views.Grid.GridView = CType(grid.MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+        For Each r As DataGridViewRow In table.Rows
+            If r.Tag IsNot Nothing AndAlso CType(view.GetRow(CInt(r.Tag)), MyProperty).KEY = key Then
+                r.Cells(col).Value = value
+                Return
+            End If
+        Next
+        Throw New ArgumentException("No row " & key)
+    End Sub
+
+    Public Sub FocusProperty(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal key As String)
+        Dim view As DevExpress.XtraGrid.Views.Grid.GridView = CType(grid.MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+        For h As Integer = 0 To view.RowCount - 1
+            If CType(view.GetRow(h), MyProperty).KEY = key Then view.FocusedRowHandle = h
+        Next
+    End Sub
+End Module
