@@ -392,7 +392,7 @@ Partial Friend Class frmWizard
                             myRecord.Item(0) = i
                             Select Case i
                                 Case -1
-                                    myRecord.Item(1) = My.Resources.ITEM_10000
+                                    myRecord.Item(1) = My.Resources.ITEM_10009
                                 Case 0
                                     myRecord.Item(1) = My.Resources.ITEM_10027
                                 Case 1

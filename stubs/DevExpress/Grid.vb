@@ -51,6 +51,7 @@ Namespace DevExpress.XtraGrid
             Table.RowHeadersVisible = False
             Table.SelectionMode = DataGridViewSelectionMode.FullRowSelect
             Table.MultiSelect = False
+            Table.BackgroundColor = SystemColors.Window
             Table.EditMode = DataGridViewEditMode.EditProgrammatically
             Controls.Add(Table)
             AddHandler Table.MouseDown, Sub(s, e) OnMouseDown(e)
