@@ -1,0 +1,88 @@
+''' <summary>The exchange with the display, against the display stand-in.</summary>
+Public Class DisplayTests
+
+    Private Shared Function Join() As DisplayStandIn.Display
+        Dim d As New DisplayStandIn.Display
+        DisplayLink.OpenPort = AddressOf d.Connect
+        glcRetry4Cmd = 10
+        Return d
+    End Function
+
+    <Fact>
+    Public Sub Configuration_SentThenReadBack_IsTheSameProject()
+        Dim d As DisplayStandIn.Display = Join()
+        Dim err As String = ""
+        glMyPRJ = New Project With {.LANG_ID = "EN", .PACKAGE_ID = 1, .ADD_PE = 33}
+        Dim p As Pagina = glMyPRJ.Pagine.Add("0")
+        p.KEY = "0"
+        Dim i As Item = p.Items.Add("0§0")
+        i.Key = "0§0"
+        i.ItemID = 5
+        i.Descri = "Hall"
+        i.IsPresent = True
+        Dim mp As MyProperty = i.MyProperties.Add("LIVELLO")
+        mp.KEY = "LIVELLO"
+        mp.Value = 2
+        glCurSkin = "skin\default"
+        glIdSkin = 1
+        Assert.True(ActDown(err), err)
+        Dim bin As Byte() = IO.File.ReadAllBytes(Path.Combine(glPathCOMMON_APPDATA, "skin", "default", "default.bin"))
+        Dim sent As Byte() = d.Received("C"c)
+        Assert.Equal(bin, sent.Skip(sent.Length - bin.Length).ToArray())
+        glMyPRJ = New Project
+        glIdSkin = 0
+        Dim skin As Integer
+        Assert.True(ActUp(skin, err), err)
+        Assert.Equal(1, skin)
+        Assert.Equal(33, glMyPRJ.ADD_PE)
+        Assert.Equal("Hall", glMyPRJ.Pagine("0").Items("0§0").Descri)
+        Assert.Equal(2, glMyPRJ.Pagine("0").Items("0§0").MyProperties("LIVELLO").Value)
+    End Sub
+
+    <Fact>
+    Public Sub DamagedFrames_AreSentAgain_ThenReported()
+        Dim d As DisplayStandIn.Display = Join()
+        Dim err As String = ""
+        Dim frame As New List(Of KeyValuePair(Of Char, Byte())) From {New KeyValuePair(Of Char, Byte())("F"c, New Byte() {1, 2, 3})}
+        d.Noise = 3
+        Assert.True(SendToDisplay(frame, err), err)
+        Assert.Equal(4, d.FramesSeen)
+        Assert.Equal(New Byte() {1, 2, 3}, d.Received("F"c))
+        d.Noise = 100
+        d.FramesSeen = 0
+        Assert.False(SendToDisplay(frame, err))
+        Assert.Equal(LoadResString(626), err)
+        Assert.Equal(glcRetry4Cmd, d.FramesSeen)
+    End Sub
+
+    <Fact>
+    Public Sub RingsAndFirmware_ArriveWhole()
+        Dim d As DisplayStandIn.Display = Join()
+        Dim err As String = ""
+        Dim folder As String = Path.Combine(glPathCOMMON_APPDATA, "tmpRingsPrj")
+        Directory.CreateDirectory(folder)
+        IO.File.WriteAllBytes(Path.Combine(folder, "a.wav"), New Byte() {1, 2, 3, 4})
+        glMyRings = New Rings
+        Dim r As Ring = glMyRings.Add("k1")
+        r.CLSID = "k1"
+        r.Number = 1
+        r.RingEvent = 2
+        r.FileName = "a.wav"
+        Assert.True(ActDownRing(err), err)
+        Dim jtr As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString & ".jtr")
+        IO.File.WriteAllBytes(jtr, d.Received("R"c))
+        IO.File.Delete(Path.Combine(folder, "a.wav"))
+        Assert.True(LoadPrjRing(jtr, err), err)
+        Assert.Equal(2, glMyRings("k1").RingEvent)
+        Assert.Equal(New Byte() {1, 2, 3, 4}, IO.File.ReadAllBytes(Path.Combine(folder, "a.wav")))
+        IO.File.Delete(jtr)
+
+        Dim frw As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString & ".frw")
+        IO.File.WriteAllBytes(frw, New Byte() {9, 8, 7})
+        glNoFPGA = True
+        Assert.True(SendToDisplay(New List(Of KeyValuePair(Of Char, Byte())) From {New KeyValuePair(Of Char, Byte())("F"c, frmDWNFRW.FirmwarePayload(frw))}, err), err)
+        glNoFPGA = False
+        Assert.Equal(New Byte() {2, 9, 8, 7}, d.Received("F"c))
+        IO.File.Delete(frw)
+    End Sub
+End Class
