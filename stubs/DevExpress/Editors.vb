@@ -301,6 +301,7 @@ Namespace DevExpress.XtraEditors
             Properties.Owner = Me
             Minimum = Properties.Minimum
             Maximum = Properties.Maximum
+            AddHandler ValueChanged, Sub(sender, e) RaiseEvent EditValueChanged(Me, e)
         End Sub
 
         Public Property EditValue() As Object
@@ -311,10 +312,5 @@ Namespace DevExpress.XtraEditors
                 If v IsNot Nothing Then Value = CInt(v)
             End Set
         End Property
-
-        Protected Overrides Sub OnValueChanged(ByVal e As EventArgs)
-            MyBase.OnValueChanged(e)
-            RaiseEvent EditValueChanged(Me, e)
-        End Sub
     End Class
 End Namespace
