@@ -87,6 +87,16 @@ Module ModGen
         End If
     End Sub
 
+    ''' <summary>Gives a small dialog its caption, size and fixed border, centred on its owner.</summary>
+    Public Sub MakeDialog(ByVal frm As Form, ByVal caption As String, ByVal width As Integer, ByVal height As Integer)
+        frm.Text = caption
+        frm.ClientSize = New Size(width, height)
+        frm.FormBorderStyle = FormBorderStyle.FixedDialog
+        frm.MaximizeBox = False
+        frm.MinimizeBox = False
+        frm.StartPosition = FormStartPosition.CenterParent
+    End Sub
+
     ''' <summary>
     ''' Whether a name can be shown on the display: not blank, and only characters of the
     ''' display's 8-bit character set (codes 32 to 255).

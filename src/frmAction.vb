@@ -5,12 +5,7 @@ Friend Class frmAction
     Public lcAction As Integer
 
     Public Sub New()
-        Me.Text = LoadResString(10)
-        Me.ClientSize = New Size(420, 110)
-        Me.FormBorderStyle = FormBorderStyle.FixedDialog
-        Me.MaximizeBox = False
-        Me.MinimizeBox = False
-        Me.StartPosition = FormStartPosition.CenterParent
+        MakeDialog(Me, LoadResString(10), 420, 110)
         Me.Controls.Add(New Label With {.Text = LoadResString(631), .Location = New Point(12, 12), .Size = New Size(396, 40)})
         For a As Integer = 0 To 2
             Dim choice As Integer = a

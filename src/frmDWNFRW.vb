@@ -12,12 +12,7 @@ Friend Class frmDWNFRW
     Private WithEvents cmdSend As New Button With {.Location = New Point(200, 124), .Size = New Size(100, 30)}
 
     Public Sub New()
-        Me.Text = LoadResString(644)
-        Me.ClientSize = New Size(422, 166)
-        Me.FormBorderStyle = FormBorderStyle.FixedDialog
-        Me.MaximizeBox = False
-        Me.MinimizeBox = False
-        Me.StartPosition = FormStartPosition.CenterParent
+        MakeDialog(Me, LoadResString(644), 422, 166)
         cmdBrowse.Text = LoadResString(646)
         cmdSend.Text = LoadResString(647)
         Dim cmdClose As New Button With {.Text = LoadResString(648), .Location = New Point(310, 124), .Size = New Size(100, 30), .DialogResult = DialogResult.Cancel}

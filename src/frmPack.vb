@@ -5,12 +5,7 @@ Friend Class frmPack
     Public lstPack As New ListBox With {.Location = New Point(12, 32), .Size = New Size(296, 120)}
 
     Public Sub New()
-        Me.Text = LoadResString(10)
-        Me.ClientSize = New Size(320, 200)
-        Me.FormBorderStyle = FormBorderStyle.FixedDialog
-        Me.MaximizeBox = False
-        Me.MinimizeBox = False
-        Me.StartPosition = FormStartPosition.CenterParent
+        MakeDialog(Me, LoadResString(10), 320, 200)
         Dim ok As New Button With {.Text = LoadResString(642), .Location = New Point(76, 160), .Size = New Size(112, 30)}
         Dim cancel As New Button With {.Text = LoadResString(643), .Location = New Point(196, 160), .Size = New Size(112, 30), .DialogResult = DialogResult.Cancel}
         AddHandler ok.Click, AddressOf cmdOK_Click

@@ -5,12 +5,7 @@ Friend Class frmPrj
     Public lblData As New Label With {.Location = New Point(12, 12), .Size = New Size(356, 110)}
 
     Public Sub New()
-        Me.Text = LoadResString(635)
-        Me.ClientSize = New Size(380, 170)
-        Me.FormBorderStyle = FormBorderStyle.FixedDialog
-        Me.MaximizeBox = False
-        Me.MinimizeBox = False
-        Me.StartPosition = FormStartPosition.CenterParent
+        MakeDialog(Me, LoadResString(635), 380, 170)
         Dim ok As New Button With {.Text = LoadResString(642), .Location = New Point(256, 128), .Size = New Size(112, 30), .DialogResult = DialogResult.OK}
         Me.Controls.Add(lblData)
         Me.Controls.Add(ok)

@@ -12,12 +12,9 @@ Friend Class frmWait
     Public lcId_skin As Integer
 
     Public Sub New()
-        Me.Text = LoadResString(10)
-        Me.ClientSize = New Size(360, 100)
-        Me.FormBorderStyle = FormBorderStyle.FixedDialog
+        MakeDialog(Me, LoadResString(10), 360, 100)
         Me.ControlBox = False
         Me.ShowInTaskbar = False
-        Me.StartPosition = FormStartPosition.CenterParent
         Me.Controls.Add(lblOpe)
     End Sub
 
