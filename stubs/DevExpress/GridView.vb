@@ -295,7 +295,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 If CType(item, RepositoryItemButtonEdit).TextEditStyle <> TextEditStyles.Standard Then cell.ReadOnly = True
             ElseIf TypeOf item Is RepositoryItemPictureEdit OrElse TypeOf value Is Image Then
                 cell = New DataGridViewImageCell With {.ImageLayout = DataGridViewImageCellLayout.Zoom}
-                cell.Style.NullValue = NoImage
+                If value Is Nothing Then value = NoImage
             Else
                 Dim text As New DataGridViewTextBoxCell
                 If TypeOf item Is RepositoryItemTextEdit AndAlso CType(item, RepositoryItemTextEdit).MaxLength > 0 Then text.MaxInputLength = CType(item, RepositoryItemTextEdit).MaxLength
