@@ -85,4 +85,39 @@ Public Class DisplayTests
         Assert.Equal(New Byte() {2, 9, 8, 7}, d.Received("F"c))
         IO.File.Delete(frw)
     End Sub
+
+    <Fact>
+    Public Sub UpgradeSwitch_ReadsPostIni_ThenOpensItsProjectAndPort()
+        Dim ini As String = Path.Combine(glPathCOMMON_APPDATA, "POST.INI")
+        Dim prj As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString & ".jtv")
+        Dim f As New frmWizard
+        Dim read As Reflection.MethodInfo = GetType(frmWizard).GetMethod("ReadInitforUpgrade", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Try
+            TiAxoluteDisplay.My.MyApplication.ReadSwitches(New String() {"/LOG", "/UPGRADE=EN"})
+            Assert.True(glGoUpgrade)
+            Assert.Equal("EN", glLangUpgrade)
+            If IO.File.Exists(ini) Then IO.File.Delete(ini)
+            Dim args As Object() = {glLangUpgrade, ""}
+            Assert.Equal(0, read.Invoke(f, args))
+            Assert.Contains("POST.INI", CStr(args(1)))
+            glMyPRJ = New Project With {.LANG_ID = "EN", .ADD_PI = 4}
+            glMyPRJ.Pagine.Add("0").KEY = "0"
+            glIdSkin = 1
+            Dim err As String = ""
+            Assert.True(SavePrj(prj, err), err)
+            glMyPRJ = New Project
+            IO.File.WriteAllText(ini, "[EN]" & vbCrLf & "PROJECT=" & prj & vbCrLf & "COMPORT=5" & vbCrLf)
+            Assert.Equal(1, read.Invoke(f, args))
+            Assert.Equal(5, glComPort)
+            Assert.Equal(4, glMyPRJ.ADD_PI)
+            Assert.Equal(prj, glFilePRJ)
+        Finally
+            glGoUpgrade = False
+            glLogging = False
+            glComPort = 1
+            f.Dispose()
+            If IO.File.Exists(ini) Then IO.File.Delete(ini)
+            If IO.File.Exists(prj) Then IO.File.Delete(prj)
+        End Try
+    End Sub
 End Class
