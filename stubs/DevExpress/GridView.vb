@@ -40,7 +40,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private mFocused As Integer = -1
         Private mFilling As Boolean
         Private mTable As DataGridView
-        Private mEditOld As Object
         Private Shared ReadOnly NoImage As New Bitmap(1, 1)
 
         Public Event CustomRowCellEdit As EventHandler(Of CustomRowCellEditEventArgs)
@@ -203,7 +202,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If mTable Is GridControl.Table Then Return
             mTable = GridControl.Table
             AddHandler mTable.CellValueChanged, AddressOf Table_CellValueChanged
-            AddHandler mTable.CellBeginEdit, Sub(s, e) mEditOld = mTable(e.ColumnIndex, e.RowIndex).Value
             AddHandler mTable.CurrentCellChanged, AddressOf Table_CurrentCellChanged
             AddHandler mTable.CellMouseClick, AddressOf Table_CellMouseClick
             AddHandler mTable.CurrentCellDirtyStateChanged, AddressOf Table_DirtyStateChanged
@@ -220,8 +218,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim keep As Integer = mFocused
             mTable.Rows.Clear()
             mTable.Columns.Clear()
-            Dim editable As Object = CType(OptionsBehavior, PropertyBag).GetValue("Editable")
-            Dim readOnlyView As Boolean = editable IsNot Nothing AndAlso Not CBool(editable)
+            Dim readOnlyView As Boolean = Not ViewIsEditable()
             For Each c As GridColumn In Columns.Where(Function(x) x.Visible AndAlso x.GroupIndex < 0).OrderBy(Function(x) x.VisibleIndex)
                 Dim tc As New DataGridViewTextBoxColumn With {.HeaderText = c.Caption, .Width = c.Width, .Tag = c, .SortMode = DataGridViewColumnSortMode.NotSortable}
                 mTable.Columns.Add(tc)
@@ -302,13 +299,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 cell = text
             End If
             cell.Value = value
-            FinishCell(cell, readOnlyView, col)
+            If readOnlyView OrElse Not col.IsEditable() Then cell.ReadOnly = True
             Return cell
         End Function
-
-        Private Sub FinishCell(ByVal cell As DataGridViewCell, ByVal readOnlyView As Boolean, ByVal col As GridColumn)
-            If readOnlyView OrElse Not col.IsEditable() Then cell.ReadOnly = True
-        End Sub
 
         Private Function ViewIsEditable() As Boolean
             Dim editable As Object = CType(OptionsBehavior, PropertyBag).GetValue("Editable")
@@ -342,7 +335,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     Return
                 End If
             End If
-            If Not ViewIsEditable() OrElse Not col.IsEditable() OrElse cell.ReadOnly OrElse TypeOf cell Is DataGridViewImageCell Then Return
+            If cell.ReadOnly OrElse TypeOf cell Is DataGridViewImageCell Then Return
             mTable.BeginEdit(True)
             Dim combo As ComboBox = TryCast(mTable.EditingControl, ComboBox)
             If combo IsNot Nothing Then combo.DroppedDown = True
