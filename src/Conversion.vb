@@ -1,8 +1,8 @@
 Namespace Global.Bticino.SoundConverter
     ''' <summary>
     ''' The sound converter as the ringtone step calls it: this project's FrmConvertWav under the
-    ''' converter's name. Show opens the form modally; GetResponse and GetValues hand back the
-    ''' file it produced.
+    ''' converter's name. Show opens the form modally and puts the sound it produced into
+    ''' TempPath under the name of the sound chosen; GetResponse and GetValues hand that file back.
     ''' </summary>
     Public Class Conversion
         Public Property LogLevel() As Integer
@@ -17,10 +17,14 @@ Namespace Global.Bticino.SoundConverter
         End Sub
 
         Public Sub Show()
+            mFileOut = ""
             Using frm As New Global.TiAxoluteDisplay.FrmConvertWav
                 Global.TiAxoluteDisplay.SetRight2Left(frm)
                 frm.ShowDialog()
-                mFileOut = frm.FileOut
+                If frm.FileOut <> "" Then
+                    mFileOut = System.IO.Path.Combine(TempPath, frm.WaveName)
+                    System.IO.File.Copy(frm.FileOut, mFileOut, True)
+                End If
             End Using
         End Sub
 

@@ -164,4 +164,36 @@ Public Class RingStepsTests
             f.Dispose()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub BrowseButton_PutsTheConvertedSegmentIntoTheRing()
+        Dim source As String = Wave(8, 22050)
+        Dim f As New frmWizard
+        Dim driver As New Timer With {.Interval = 100}
+        AddHandler driver.Tick, Sub()
+                                    For Each c As FrmConvertWav In Application.OpenForms.OfType(Of FrmConvertWav)().ToList()
+                                        driver.Stop()
+                                        GetType(FrmConvertWav).GetMethod("ConvertIT", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {source})
+                                        c.WaveName = "Doorbell.wav"
+                                        c.TrackBarControl1.Value = 1
+                                        c.cmdCD.PerformClick()
+                                    Next
+                                End Sub
+        Try
+            f.Show()
+            f.cmdRing.PerformClick()
+            f.cmdAddRing.PerformClick()
+            driver.Start()
+            Dim browse As New DevExpress.XtraEditors.Controls.EditorButton With {.Tag = "COLBROWSE"}
+            GetType(frmWizard).GetMethod("repositoryItemButtonEdit_ButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, New Object() {Nothing, New DevExpress.XtraEditors.Controls.ButtonPressedEventArgs(browse)})
+            Dim r As Ring = glMyRings.Cast(Of Ring).Single()
+            Assert.Equal("Doorbell.wav", r.Description)
+            Dim wav As Byte() = IO.File.ReadAllBytes(Path.Combine(glPathCOMMON_APPDATA, "tmpRingsPrj", r.FileName))
+            Assert.Equal(11025, BitConverter.ToInt32(wav, 24))
+        Finally
+            driver.Dispose()
+            f.Dispose()
+            IO.File.Delete(source)
+        End Try
+    End Sub
 End Class
