@@ -102,7 +102,6 @@ Namespace DevExpress.XtraGrid.Columns
     Public Class GridColumn
         Inherits Component
 
-        Private mVisible As Boolean = True
         Private mVisibleIndex As Integer = -1
         Public Property Name() As String = ""
         Public Property FieldName() As String = ""
@@ -115,14 +114,7 @@ Namespace DevExpress.XtraGrid.Columns
         Public ReadOnly Property AppearanceCell() As New AppearanceObject
         Public ReadOnly Property AppearanceHeader() As New AppearanceObject
 
-        Public Property Visible() As Boolean
-            Get
-                Return mVisible
-            End Get
-            Set(ByVal value As Boolean)
-                mVisible = value
-            End Set
-        End Property
+        Public Property Visible() As Boolean = True
 
         ''' <summary>The column's place among the shown ones; below 0 hides it.</summary>
         Public Property VisibleIndex() As Integer
@@ -131,13 +123,12 @@ Namespace DevExpress.XtraGrid.Columns
             End Get
             Set(ByVal value As Integer)
                 mVisibleIndex = value
-                mVisible = value >= 0
+                Visible = value >= 0
             End Set
         End Property
 
         Friend Function IsEditable() As Boolean
-            Dim allow As Object = CType(OptionsColumn, PropertyBag).GetValue("AllowEdit")
-            Return allow Is Nothing OrElse CBool(allow)
+            Return CType(OptionsColumn, PropertyBag).IsOn("AllowEdit")
         End Function
     End Class
 

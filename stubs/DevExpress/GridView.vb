@@ -218,7 +218,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim keep As Integer = mFocused
             mTable.Rows.Clear()
             mTable.Columns.Clear()
-            Dim readOnlyView As Boolean = Not ViewIsEditable()
+            Dim readOnlyView As Boolean = Not CType(OptionsBehavior, PropertyBag).IsOn("Editable")
             For Each c As GridColumn In Columns.Where(Function(x) x.Visible AndAlso x.GroupIndex < 0).OrderBy(Function(x) x.VisibleIndex)
                 Dim tc As New DataGridViewTextBoxColumn With {.HeaderText = c.Caption, .Width = c.Width, .Tag = c, .SortMode = DataGridViewColumnSortMode.NotSortable}
                 mTable.Columns.Add(tc)
@@ -301,11 +301,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
             cell.Value = value
             If readOnlyView OrElse Not col.IsEditable() Then cell.ReadOnly = True
             Return cell
-        End Function
-
-        Private Function ViewIsEditable() As Boolean
-            Dim editable As Object = CType(OptionsBehavior, PropertyBag).GetValue("Editable")
-            Return editable Is Nothing OrElse CBool(editable)
         End Function
 
         Private Sub Table_CurrentCellChanged(ByVal sender As Object, ByVal e As EventArgs)

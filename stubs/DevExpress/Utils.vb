@@ -58,6 +58,12 @@ Namespace DevExpress.Utils
             Return v
         End Function
 
+        ''' <summary>A switch that holds unless it was set to False.</summary>
+        Public Function IsOn(ByVal name As String) As Boolean
+            Dim v As Object = GetValue(name)
+            Return v Is Nothing OrElse CBool(v)
+        End Function
+
         Public Overrides Function TryGetMember(ByVal binder As GetMemberBinder, ByRef result As Object) As Boolean
             If Not mValues.TryGetValue(binder.Name, result) Then
                 result = NewGroup(binder.Name)
