@@ -163,7 +163,11 @@ Module DisplayLink
     ''' <summary>Reads the configuration back ('U') into glMyPRJ through ReadConfig; skin gets its skin id.</summary>
     Public Function ActUp(ByRef skin As Integer, ByRef ERROUT As String) As Boolean
         Dim payload() As Byte = ReadFromDisplay("U"c, ERROUT)
-        If payload Is Nothing OrElse payload.Length < 4 Then Return False
+        If payload Is Nothing Then Return False
+        If payload.Length < 4 Then
+            ERROUT = LoadResString(653)
+            Return False
+        End If
         Dim cfg As String = glPathCOMMON_APPDATA & "\temp\tvideocfg.ini"
         Dim ini(BitConverter.ToInt32(payload, 0) - 1) As Byte
         Array.Copy(payload, 4, ini, 0, ini.Length)

@@ -487,6 +487,7 @@ Partial Friend Class frmWizard
             frmWait.Timer1.Enabled = True
             SetRight2Left(frmWait)
             VB6.ShowForm(frmWait, 1, Me)
+            ACTDOWN = frmWait.Tag = "OK"
 
         End If
 

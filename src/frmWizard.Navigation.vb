@@ -85,8 +85,8 @@ Partial Friend Class frmWizard
         End With
     End Sub
 
-    Private Sub cmbCom_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbCom.SelectedIndexChanged
-        If cmbCom.SelectedIndex >= 0 Then glComPort = VB6.GetItemData(cmbCom, cmbCom.SelectedIndex)
+    Private Sub cmbCom_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbCom.SelectedIndexChanged, cmbCom2.SelectedIndexChanged
+        If sender.SelectedIndex >= 0 Then glComPort = VB6.GetItemData(sender, sender.SelectedIndex)
     End Sub
 
     Private Sub cmdBackRing_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBackRing.Click

@@ -12,6 +12,7 @@ Public Class DisplayTests
     Public Sub Configuration_SentThenReadBack_IsTheSameProject()
         Dim d As DisplayStandIn.Display = Join()
         Dim err As String = ""
+        Dim f As New frmWizard
         glMyPRJ = New Project With {.LANG_ID = "EN", .PACKAGE_ID = 1, .ADD_PE = 33}
         Dim p As Pagina = glMyPRJ.Pagine.Add("0")
         p.KEY = "0"
@@ -25,7 +26,14 @@ Public Class DisplayTests
         mp.Value = 2
         glCurSkin = "skin\default"
         glIdSkin = 1
-        Assert.True(ActDown(err), err)
+        Dim send As Reflection.MethodInfo = GetType(frmWizard).GetMethod("ACTDOWN", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Using boxes As New MessageBoxes(DialogResult.OK)
+            d.Noise = 100
+            Assert.False(send.Invoke(f, Nothing))
+            d.Noise = 0
+            Assert.True(send.Invoke(f, Nothing))
+        End Using
+        f.Dispose()
         Dim bin As Byte() = IO.File.ReadAllBytes(Path.Combine(glPathCOMMON_APPDATA, "skin", "default", "default.bin"))
         Dim sent As Byte() = d.Received("C"c)
         Assert.Equal(bin, sent.Skip(sent.Length - bin.Length).ToArray())
