@@ -27,8 +27,8 @@ Module Wizard
         Return CType(f.Controls.Find(name, True)(0), DevExpress.XtraGrid.GridControl)
     End Function
 
-    ''' <summary>Types value into the value cell of the grid's row whose property KEY is key.</summary>
-    Public Sub EditProperty(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal key As String, ByVal value As Object)
+    ''' <summary>The value cell of the grid's row whose property KEY is key.</summary>
+    Private Function ValueCell(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal key As String) As DataGridViewCell
         Dim table As DataGridView = grid.Controls.OfType(Of DataGridView)().First()
         Dim col As Integer = -1
         For Each c As DataGridViewColumn In table.Columns
@@ -36,12 +36,24 @@ Module Wizard
         Next
         Dim view As DevExpress.XtraGrid.Views.Grid.GridView = CType(grid.MainView, DevExpress.XtraGrid.Views.Grid.GridView)
         For Each r As DataGridViewRow In table.Rows
-            If r.Tag IsNot Nothing AndAlso CType(view.GetRow(CInt(r.Tag)), MyProperty).KEY = key Then
-                r.Cells(col).Value = value
-                Return
-            End If
+            If r.Tag IsNot Nothing AndAlso CType(view.GetRow(CInt(r.Tag)), MyProperty).KEY = key Then Return r.Cells(col)
         Next
         Throw New ArgumentException("No row " & key)
+    End Function
+
+    ''' <summary>Types value into the value cell of the grid's row whose property KEY is key.</summary>
+    Public Sub EditProperty(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal key As String, ByVal value As Object)
+        ValueCell(grid, key).Value = value
+    End Sub
+
+    ''' <summary>Picks the entry shown in the list editor of row key's value cell, as a user does.</summary>
+    Public Sub PickProperty(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal key As String, ByVal shown As String)
+        Dim cell As DataGridViewCell = ValueCell(grid, key)
+        cell.DataGridView.CurrentCell = cell
+        cell.DataGridView.BeginEdit(True)
+        Dim combo As ComboBox = CType(cell.DataGridView.EditingControl, ComboBox)
+        combo.SelectedIndex = combo.Items.IndexOf(shown)
+        GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(combo, New Object() {EventArgs.Empty})
     End Sub
 
     Public Sub FocusProperty(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal key As String)

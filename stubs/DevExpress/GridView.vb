@@ -205,6 +205,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             AddHandler mTable.CurrentCellChanged, AddressOf Table_CurrentCellChanged
             AddHandler mTable.CellMouseClick, AddressOf Table_CellMouseClick
             AddHandler mTable.CurrentCellDirtyStateChanged, AddressOf Table_DirtyStateChanged
+            AddHandler mTable.EditingControlShowing, AddressOf Table_EditingControlShowing
             AddHandler mTable.DataError, Sub(s, e) e.ThrowException = False
             AddHandler mTable.RowPostPaint, AddressOf Table_RowPostPaint
         End Sub
@@ -313,6 +314,30 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If mTable.IsCurrentCellDirty AndAlso TypeOf mTable.CurrentCell Is DataGridViewComboBoxCell Then
                 mTable.CommitEdit(DataGridViewDataErrorContexts.Commit)
             End If
+        End Sub
+
+        ''' <summary>
+        ''' As in the real grid, typing raises CellValueChanging at each change, and a pick in a
+        ''' lookup's list is posted at once.
+        ''' </summary>
+        Private Sub Table_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs)
+            Dim combo As ComboBox = TryCast(e.Control, ComboBox)
+            RemoveHandler e.Control.TextChanged, AddressOf Editor_TextChanged
+            If combo Is Nothing Then
+                AddHandler e.Control.TextChanged, AddressOf Editor_TextChanged
+                Return
+            End If
+            RemoveHandler combo.SelectionChangeCommitted, AddressOf Combo_SelectionChangeCommitted
+            AddHandler combo.SelectionChangeCommitted, AddressOf Combo_SelectionChangeCommitted
+        End Sub
+
+        Private Sub Editor_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
+            If Not mTable.IsCurrentCellInEditMode Then Return
+            RaiseEvent CellValueChanging(Me, New CellValueChangedEventArgs(mFocused, CType(mTable.Columns(mTable.CurrentCell.ColumnIndex).Tag, GridColumn), CType(sender, Control).Text))
+        End Sub
+
+        Private Sub Combo_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs)
+            mTable.CommitEdit(DataGridViewDataErrorContexts.Commit)
         End Sub
 
         ''' <summary>A click opens the cell's editor, or presses the button under the mouse.</summary>
