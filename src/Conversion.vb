@@ -9,11 +9,9 @@ Namespace Global.Bticino.SoundConverter
         Public Property TextID() As Integer
         Public Property TempPath() As String = ""
         Public Property InitialLang() As String = ""
-        Private mXmlData As String = ""
         Private mFileOut As String = ""
 
         Public Sub SetXmlData(ByVal xml As String)
-            mXmlData = xml
         End Sub
 
         Public Sub Show()

@@ -73,7 +73,7 @@ Module DisplayLink
 
     ''' <summary>Sends one frame until the display acknowledges it; False with ERROUT after glcRetry4Cmd refusals.</summary>
     Public Function SendFrame(ByVal port As System.IO.Stream, ByVal cmd As Char, ByVal payload() As Byte, ByRef ERROUT As String) As Boolean
-        For i As Integer = 1 To Math.Max(1, glcRetry4Cmd)
+        For i As Integer = 1 To glcRetry4Cmd
             WriteFrame(port, cmd, payload)
             If ReadByte(port) = ACK Then Return True
         Next
@@ -83,7 +83,7 @@ Module DisplayLink
 
     ''' <summary>Asks the display for its frame of command cmd ('U') and reads it, acknowledging it; Nothing with ERROUT on failure.</summary>
     Public Function RequestFrame(ByVal port As System.IO.Stream, ByVal cmd As Char, ByRef ERROUT As String) As Byte()
-        For i As Integer = 1 To Math.Max(1, glcRetry4Cmd)
+        For i As Integer = 1 To glcRetry4Cmd
             WriteFrame(port, cmd, New Byte() {})
             If ReadByte(port) = ACK Then
                 Dim answer As Char

@@ -392,7 +392,7 @@ Friend Class FrmConvertWav
                 .lType = 1635017060
                 .lLen = databyte.Length
             End With
-            Dim NewFileName As String = Path.GetDirectoryName(FileTot.Replace("\", Path.DirectorySeparatorChar)) & "\" & "TMP_" & lccFileNameSegmentTest
+            Dim NewFileName As String = Directory.GetParent(FileTot).ToString & "\" & "TMP_" & lccFileNameSegmentTest
 
             If File.Exists(NewFileName) Then File.Delete(NewFileName)
             Dim fsNew As System.IO.FileStream = New System.IO.FileStream(NewFileName, IO.FileMode.Create)
@@ -416,7 +416,7 @@ Friend Class FrmConvertWav
 
                 ' The segment is written next to FileTot. cmdSave and cmdCD look for it in
                 ' lcAPPPATH, so both only find it while FileTot lives there.
-                FileSegment = Path.GetDirectoryName(FileTot.Replace("\", Path.DirectorySeparatorChar)) & "\" & lccFileNameSegmentTest
+                FileSegment = Directory.GetParent(FileTot).ToString & "\" & lccFileNameSegmentTest
                 If File.Exists(FileSegment) Then File.Delete(FileSegment)
 
                 WaveExCtrl1.RecordFormat.FormatIndex = TAPIEx.WaveExNet.WAVE_FORMAT_INDEX.WAVE_FORMAT_11025HZ_8BITS_MONO

@@ -8,13 +8,14 @@ Friend Class frmAction
         MakeDialog(Me, LoadResString(10), 420, 110)
         Me.Controls.Add(New Label With {.Text = LoadResString(631), .Location = New Point(12, 12), .Size = New Size(396, 40)})
         For a As Integer = 0 To 2
-            Dim choice As Integer = a
-            Dim b As New Button With {.Text = LoadResString(632 + a), .Location = New Point(12 + 136 * a, 64), .Size = New Size(124, 32)}
-            AddHandler b.Click, Sub()
-                                    lcAction = choice
-                                    Close()
-                                End Sub
+            Dim b As New Button With {.Text = LoadResString(632 + a), .Tag = a, .Location = New Point(12 + 136 * a, 64), .Size = New Size(124, 32)}
+            AddHandler b.Click, AddressOf Choice_Click
             Me.Controls.Add(b)
         Next
+    End Sub
+
+    Private Sub Choice_Click(ByVal sender As Object, ByVal e As EventArgs)
+        lcAction = CInt(CType(sender, Button).Tag)
+        Close()
     End Sub
 End Class

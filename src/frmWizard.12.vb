@@ -488,7 +488,7 @@ Partial Friend Class frmWizard
                             myComm = System.Guid.NewGuid.ToString & ".wav"
                             myComm = glPathCOMMON_APPDATA & "\tmpRingsPrj\" & myComm
                             File.Copy(myFileSel, myComm, True)
-                            myRing.FileName = Path.GetFileName(myComm.Replace("\", Path.DirectorySeparatorChar))
+                            myRing.FileName = Path.GetFileName(myComm)
                             ' The description becomes the first 30 characters of the source
                             ' file name, for example "Doorbell.wav".
                             myRing.Description = Mid(Path.GetFileName(myFileSel), 1, 30)

@@ -15,7 +15,6 @@ Partial Friend Class frmWizard
         Dim nAltStep As Short
         Select Case cmdNav.GetIndex(eventSender)
             Case BTN_CANCEL, BTN_FINISH
-                mbFinishOK = (mnCurStep = STEP_FINISH)
                 Me.Close()
             Case BTN_BACK
                 nAltStep = mnCurStep - 1
@@ -48,20 +47,18 @@ Partial Friend Class frmWizard
         Tw.Nodes.Clear()
         Dim root As Pagina = glMyPRJ.Pagine("0")
         If root Is Nothing Then Return
-        AddPageNode(Tw.Nodes, root, New List(Of String))
+        AddPageNode(Tw.Nodes, root)
         If bExpand Then Tw.ExpandAll()
     End Sub
 
-    Private Sub AddPageNode(ByVal nodes As TreeNodeCollection, ByVal p As Pagina, ByVal seen As List(Of String))
-        If seen.Contains(p.KEY) Then Return
-        seen.Add(p.KEY)
+    Private Sub AddPageNode(ByVal nodes As TreeNodeCollection, ByVal p As Pagina)
         Dim pageNode As TreeNode = nodes.Add("P" & p.KEY, LoadResString(87) & " " & GetMenuPageNum(p.KEY), "pagina", "pagina")
         For Each i As Item In p.Items
             If Not i.IsPresent Then Continue For
             Dim itemNode As TreeNode = pageNode.Nodes.Add(i.Key, i.Descri, "tipo" & i.ItemType, "tipo" & i.ItemType)
             Dim linked As Pagina = Nothing
             If i.ItemType = 2 Then linked = glMyPRJ.Pagine(CStr(i.PageLink))
-            If linked IsNot Nothing Then AddPageNode(itemNode.Nodes, linked, seen)
+            If linked IsNot Nothing Then AddPageNode(itemNode.Nodes, linked)
         Next
     End Sub
 

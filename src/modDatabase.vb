@@ -17,7 +17,11 @@ Module modDatabase
     End Function
 
     Private Function Chain(ByVal L1 As String, ByVal L2 As String, ByVal L3 As String, ByVal L4 As String, ByVal L5 As String) As String
-        Return String.Join("/", New String() {L1, L2, L3, L4, L5}.Where(Function(s) s <> "").ToArray())
+        Dim page As String = ""
+        For Each L As String In New String() {L1, L2, L3, L4, L5}
+            If L <> "" Then page = If(page = "", L, page & "/" & L)
+        Next
+        Return page
     End Function
 
     ''' <summary>

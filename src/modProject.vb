@@ -7,26 +7,11 @@ Module modProject
     Public Const PRJ_PROGRAM As String = "TiAxoluteNighterAndWhiceStation"
     Private Const PRJ_CODE As String = "YOUR_DECRYPT_CODE"
 
-    ''' <summary>An INI file read whole: section, then key, both case-insensitive.</summary>
-    Private Function ParseIni(ByVal file As String) As Dictionary(Of String, Dictionary(Of String, String))
-        Dim ini As New Dictionary(Of String, Dictionary(Of String, String))(StringComparer.OrdinalIgnoreCase)
-        Dim section As Dictionary(Of String, String) = Nothing
-        For Each line As String In System.IO.File.ReadAllLines(file, System.Text.Encoding.UTF8)
-            Dim t As String = line.Trim()
-            If t.StartsWith("[") AndAlso t.EndsWith("]") Then
-                section = New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
-                ini(t.Substring(1, t.Length - 2)) = section
-            ElseIf section IsNot Nothing AndAlso t.IndexOf("="c) > 0 Then
-                section(t.Substring(0, t.IndexOf("="c)).Trim()) = t.Substring(t.IndexOf("="c) + 1)
-            End If
-        Next
-        Return ini
-    End Function
-
-    Private Function Key(ByVal section As Dictionary(Of String, String), ByVal name As String) As String
-        Dim v As String = ""
-        If section IsNot Nothing Then section.TryGetValue(name, v)
-        Return If(v, "")
+    ''' <summary>Key name of section in file, read through GetPrivateProfileString.</summary>
+    Private Function Key(ByVal file As String, ByVal section As String, ByVal name As String) As String
+        Dim buffer As String = Space(1024)
+        Dim n As Integer = GetPrivateProfileString(section, name, "", buffer, 1024, file)
+        Return Strings.Left(buffer, n)
     End Function
 
     ''' <summary>Writes the whole of glMyPRJ, the skin and this computer's name into file.</summary>
@@ -95,69 +80,59 @@ Module modProject
     ''' program, 2 when another computer wrote it, 1 otherwise.
     ''' </summary>
     Public Function ReadConfig(ByVal file As String, ByRef ERROUT As String) As Integer
-        Dim ini As Dictionary(Of String, Dictionary(Of String, String))
-        Try
-            ini = ParseIni(file)
-        Catch ex As Exception
-            ERROUT = ex.Message
-            Return 0
-        End Try
-        Dim g As Dictionary(Of String, String) = Nothing
-        ini.TryGetValue("GENERALE", g)
-        If Key(g, "PROGRAM") <> PRJ_PROGRAM Then
+        Dim g As String = "GENERALE"
+        If Key(file, g, "PROGRAM") <> PRJ_PROGRAM Then
             ERROUT = LoadResString(630)
             Return 0
         End If
         Dim prj As New Project
         With prj
-            .IsValidConf = CInt(Val(Key(g, "IsValidConf")))
-            .LANG_ID = Key(g, "LANG_ID")
-            .PACKAGE_ID = CInt(Val(Key(g, "PACKAGE_ID")))
-            .ADD_PI = CInt(Val(Key(g, "ADD_PI")))
-            .ADD_PE = CInt(Val(Key(g, "ADD_PE")))
-            .PI_SEC = Key(g, "PI_SEC") = "True"
-            .PI_AMPL = Key(g, "PI_AMPL") = "True"
-            .A_PF = CInt(Val(Key(g, "A_PF")))
-            .ABIL_CERCAPERSONE = CInt(Val(Key(g, "ABIL_CERCAPERSONE")))
-            .MODO_CERCAPERSONE = CInt(Val(Key(g, "MODO_CERCAPERSONE")))
-            .MASTERCLOCK = Key(g, "MASTERCLOCK") = "True"
+            .IsValidConf = CInt(Val(Key(file, g, "IsValidConf")))
+            .LANG_ID = Key(file, g, "LANG_ID")
+            .PACKAGE_ID = CInt(Val(Key(file, g, "PACKAGE_ID")))
+            .ADD_PI = CInt(Val(Key(file, g, "ADD_PI")))
+            .ADD_PE = CInt(Val(Key(file, g, "ADD_PE")))
+            .PI_SEC = Key(file, g, "PI_SEC") = "True"
+            .PI_AMPL = Key(file, g, "PI_AMPL") = "True"
+            .A_PF = CInt(Val(Key(file, g, "A_PF")))
+            .ABIL_CERCAPERSONE = CInt(Val(Key(file, g, "ABIL_CERCAPERSONE")))
+            .MODO_CERCAPERSONE = CInt(Val(Key(file, g, "MODO_CERCAPERSONE")))
+            .MASTERCLOCK = Key(file, g, "MASTERCLOCK") = "True"
         End With
-        For n As Integer = 1 To CInt(Val(Key(g, "PAGES")))
-            Dim ps As Dictionary(Of String, String) = Nothing
-            If Not ini.TryGetValue("PAGE" & n, ps) Then Continue For
-            Dim p As Pagina = prj.Pagine.Add(Key(ps, "KEY"))
-            p.KEY = Key(ps, "KEY")
-            p.ParentL1 = Key(ps, "ParentL1")
-            p.ParentL2 = Key(ps, "ParentL2")
-            p.ParentL3 = Key(ps, "ParentL3")
-            p.ParentL4 = Key(ps, "ParentL4")
-            p.ParentL5 = Key(ps, "ParentL5")
-            p.PageParent = Key(ps, "PageParent")
-            p.Configurated = Key(ps, "Configurated") = "True"
-            For m As Integer = 1 To CInt(Val(Key(ps, "ITEMS")))
-                Dim its As Dictionary(Of String, String) = Nothing
-                If Not ini.TryGetValue("PAGE" & n & "_ITEM" & m, its) Then Continue For
-                Dim i As Item = p.Items.Add(Key(its, "Key"))
-                i.Key = Key(its, "Key")
-                i.ItemID = CInt(Val(Key(its, "ItemID")))
-                i.ItemType = CInt(Val(Key(its, "ItemType")))
-                i.Descri = Key(its, "Descri")
-                i.IsPresent = Key(its, "IsPresent") = "True"
-                i.IsConfigurable = Key(its, "IsConfigurable") = "True"
-                i.PageLink = CInt(Val(Key(its, "PageLink")))
-                i.ItemBitmap = Key(its, "ItemBitmap")
-                i.ItemBitmapEnum = Key(its, "ItemBitmapEnum")
-                i.EnumItem = CInt(Val(Key(its, "EnumItem")))
-                For k As Integer = 1 To CInt(Val(Key(its, "PROPS")))
-                    Dim mp As MyProperty = i.MyProperties.Add(Key(its, "PROP" & k & "_KEY"))
-                    mp.KEY = Key(its, "PROP" & k & "_KEY")
-                    mp.Value = Convert.ChangeType(Key(its, "PROP" & k & "_VALUE"), Type.GetType("System." & Key(its, "PROP" & k & "_TYPE")))
+        For n As Integer = 1 To CInt(Val(Key(file, g, "PAGES")))
+            Dim ps As String = "PAGE" & n
+            Dim p As Pagina = prj.Pagine.Add(Key(file, ps, "KEY"))
+            p.KEY = Key(file, ps, "KEY")
+            p.ParentL1 = Key(file, ps, "ParentL1")
+            p.ParentL2 = Key(file, ps, "ParentL2")
+            p.ParentL3 = Key(file, ps, "ParentL3")
+            p.ParentL4 = Key(file, ps, "ParentL4")
+            p.ParentL5 = Key(file, ps, "ParentL5")
+            p.PageParent = Key(file, ps, "PageParent")
+            p.Configurated = Key(file, ps, "Configurated") = "True"
+            For m As Integer = 1 To CInt(Val(Key(file, ps, "ITEMS")))
+                Dim its As String = "PAGE" & n & "_ITEM" & m
+                Dim i As Item = p.Items.Add(Key(file, its, "Key"))
+                i.Key = Key(file, its, "Key")
+                i.ItemID = CInt(Val(Key(file, its, "ItemID")))
+                i.ItemType = CInt(Val(Key(file, its, "ItemType")))
+                i.Descri = Key(file, its, "Descri")
+                i.IsPresent = Key(file, its, "IsPresent") = "True"
+                i.IsConfigurable = Key(file, its, "IsConfigurable") = "True"
+                i.PageLink = CInt(Val(Key(file, its, "PageLink")))
+                i.ItemBitmap = Key(file, its, "ItemBitmap")
+                i.ItemBitmapEnum = Key(file, its, "ItemBitmapEnum")
+                i.EnumItem = CInt(Val(Key(file, its, "EnumItem")))
+                For k As Integer = 1 To CInt(Val(Key(file, its, "PROPS")))
+                    Dim mp As MyProperty = i.MyProperties.Add(Key(file, its, "PROP" & k & "_KEY"))
+                    mp.KEY = Key(file, its, "PROP" & k & "_KEY")
+                    mp.Value = Convert.ChangeType(Key(file, its, "PROP" & k & "_VALUE"), Type.GetType("System." & Key(file, its, "PROP" & k & "_TYPE")))
                 Next
             Next
         Next
         glMyPRJ = prj
-        glIdSkin = CInt(Val(Key(g, "IDSKIN")))
-        If Key(g, "COMPUTER") <> System.Environment.MachineName Then Return 2
+        glIdSkin = CInt(Val(Key(file, g, "IDSKIN")))
+        If Key(file, g, "COMPUTER") <> System.Environment.MachineName Then Return 2
         Return 1
     End Function
 
@@ -167,20 +142,23 @@ Module modProject
         Try
             System.IO.Directory.CreateDirectory(glPathCOMMON_APPDATA & "\temp")
             WriteConfig(cfg)
-            Dim zip As New dznet.CDZipNET
-            zip.ZIPFile = file
-            zip.ItemList.Add(cfg)
-            zip.EncryptFlag = True
-            zip.EncryptCode = PRJ_CODE
-            zip.ActionDZ = dznet.ZIPACTION.ZIP_ADD
-            If zip.ErrorCode <> dznet.ZIPRESPONSE.DZEOK Then
-                ERROUT = LoadResString(82) & " " & zip.ErrorCode.ToString
-                Return False
-            End If
-            Return True
+            Return WriteArchive(file, New List(Of String) From {cfg}, PRJ_CODE, ERROUT)
         Catch ex As Exception
             ERROUT = ex.Message
             Return False
         End Try
+    End Function
+
+    ''' <summary>Writes files into the archive file, encrypted when a code is given; False with ERROUT on failure.</summary>
+    Public Function WriteArchive(ByVal file As String, ByVal files As List(Of String), ByVal code As String, ByRef ERROUT As String) As Boolean
+        Dim zip As New dznet.CDZipNET
+        zip.ZIPFile = file
+        zip.ItemList.AddRange(files)
+        zip.EncryptFlag = code <> ""
+        zip.EncryptCode = code
+        zip.ActionDZ = dznet.ZIPACTION.ZIP_ADD
+        If zip.ErrorCode = dznet.ZIPRESPONSE.DZEOK Then Return True
+        ERROUT = LoadResString(82) & " " & zip.ErrorCode.ToString
+        Return False
     End Function
 End Module

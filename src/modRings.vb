@@ -16,7 +16,7 @@ Module modRings
         Try
             System.IO.Directory.CreateDirectory(glPathCOMMON_APPDATA & "\temp")
             Dim s As New System.Text.StringBuilder
-            Dim zip As New dznet.CDZipNET
+            Dim files As New List(Of String)
             s.AppendLine("[RINGS]")
             s.AppendLine("COUNT=" & glMyRings.Count)
             For Each r As Ring In glMyRings
@@ -27,17 +27,11 @@ Module modRings
                 s.AppendLine("Description=" & r.Description)
                 s.AppendLine("CLSID=" & r.CLSID)
                 s.AppendLine("FileName=" & r.FileName)
-                If r.FileName <> "" Then zip.ItemList.Add(RingsFolder & "\" & r.FileName)
+                If r.FileName <> "" Then files.Add(RingsFolder & "\" & r.FileName)
             Next
             System.IO.File.WriteAllText(list, s.ToString(), System.Text.Encoding.UTF8)
-            zip.ItemList.Add(list)
-            zip.ZIPFile = file
-            zip.ActionDZ = dznet.ZIPACTION.ZIP_ADD
-            If zip.ErrorCode <> dznet.ZIPRESPONSE.DZEOK Then
-                msg = zip.ErrorCode.ToString
-                Return False
-            End If
-            Return True
+            files.Add(list)
+            Return WriteArchive(file, files, "", msg)
         Catch ex As Exception
             msg = ex.Message
             Return False

@@ -32,30 +32,19 @@ End Namespace
 Namespace BTicino.GUI.Template.v2
     Public Enum LogComponentLevels
         None = 0
-        [Error] = 1
-        All = 2
     End Enum
 
-    ''' <summary>The theme of a plug-in window: its name and the folders it works in.</summary>
+    ''' <summary>The theme of a plug-in window; creating it makes the folder it works in.</summary>
     Public Class BTThemeParser
-        Public ReadOnly Property Name() As String
-        Public ReadOnly Property BaseFolder() As String
-
-        Private Sub New(ByVal name As String, ByVal baseFolder As String)
-            Me.Name = name
-            Me.BaseFolder = baseFolder
-        End Sub
-
         Public Shared Function CreateInstance(ByVal name As String, ByVal baseFolder As String, ByVal themeFile As String, ByVal language As String, ByVal logFolder As String, ByVal logLevel As Integer, ByVal levels As LogComponentLevels) As BTThemeParser
             IO.Directory.CreateDirectory(baseFolder)
-            Return New BTThemeParser(name, baseFolder)
+            Return New BTThemeParser
         End Function
     End Class
 End Namespace
 
 Namespace BTicino.GUI.Plugins.Common
     Public Enum Response
-        None = 0
         Ok = 1
         Cancel = 2
     End Enum

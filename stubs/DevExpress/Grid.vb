@@ -111,8 +111,6 @@ Namespace DevExpress.XtraGrid.Columns
         Public Property SortMode() As ColumnSortMode
         Public Property ColumnEdit() As RepositoryItem
         Public ReadOnly Property OptionsColumn() As Object = New PropertyBag
-        Public ReadOnly Property AppearanceCell() As New AppearanceObject
-        Public ReadOnly Property AppearanceHeader() As New AppearanceObject
 
         Public Property Visible() As Boolean = True
 
@@ -185,7 +183,6 @@ Namespace DevExpress.XtraGrid.Views.Base
     Public Class RowObjectCustomDrawEventArgs
         Inherits EventArgs
         Public ReadOnly Property Info() As Object
-        Public Property Handled() As Boolean
         Public Sub New(ByVal info As Object)
             Me.Info = info
         End Sub

@@ -59,7 +59,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public ReadOnly Property OptionsFilter() As Object = New PropertyBag
         Public ReadOnly Property OptionsMenu() As Object = New PropertyBag
         Public ReadOnly Property OptionsPrint() As Object = New PropertyBag
-        Public ReadOnly Property OptionsSelection() As Object = New PropertyBag
         Public Property RowHeight() As Integer = -1
         Public Property GroupRowHeight() As Integer = -1
         Public Property PreviewIndent() As Integer
@@ -488,12 +487,6 @@ Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
         Public ReadOnly Property InRow() As Boolean
             Get
                 Return RowHandle >= 0
-            End Get
-        End Property
-
-        Public ReadOnly Property InRowCell() As Boolean
-            Get
-                Return RowHandle >= 0 AndAlso Column IsNot Nothing
             End Get
         End Property
     End Class

@@ -9,12 +9,6 @@ Namespace DevExpress.Utils
         Center = 2
         Bottom = 3
     End Enum
-    Public Enum HorzAlignment
-        [Default] = 0
-        Near = 1
-        Center = 2
-        Far = 3
-    End Enum
     Public Enum WordWrap
         [Default] = 0
         Wrap = 1
@@ -31,11 +25,6 @@ Namespace DevExpress.Utils
         MouseDown = 1
         MouseUp = 2
         Click = 3
-    End Enum
-    Public Enum DefaultBoolean
-        [True] = 0
-        [False] = 1
-        [Default] = 2
     End Enum
 
     ''' <summary>

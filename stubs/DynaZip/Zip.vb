@@ -4,7 +4,6 @@ Imports Ionic.Zip
 
 Namespace CDUnZipNET
     Public Enum DUZACTION
-        DUZNOACTION = 0
         DUZEXTRACT = 1
     End Enum
 
@@ -71,7 +70,6 @@ End Namespace
 
 Namespace dznet
     Public Enum ZIPACTION
-        ZIP_NOACTION = 0
         ZIP_ADD = 1
     End Enum
 

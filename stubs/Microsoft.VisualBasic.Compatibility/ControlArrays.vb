@@ -13,10 +13,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
         Public Event DragDrop As DragEventHandler
         Public Event DragEnter As DragEventHandler
         Public Event DragOver As DragEventHandler
-        Public Event MouseDown As MouseEventHandler
-
-        Public Sub New()
-        End Sub
 
         Public Sub New(ByVal container As IContainer)
             container.Add(Me)
@@ -28,7 +24,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             AddHandler o.DragDrop, Sub(s, e) RaiseEvent DragDrop(s, e)
             AddHandler o.DragEnter, Sub(s, e) RaiseEvent DragEnter(s, e)
             AddHandler o.DragOver, Sub(s, e) RaiseEvent DragOver(s, e)
-            AddHandler o.MouseDown, Sub(s, e) RaiseEvent MouseDown(s, e)
         End Sub
 
         Public Function GetIndex(ByVal o As T) As Short
