@@ -55,11 +55,36 @@ Public Class EditorTests
             Assert.Equal(17, f.getTypeItemFromPage(page.KEY))
             Assert.Equal("1.3", f.GetMenuPageNum(page.KEY))
             Dim key As String = page.KEY
-            GetType(frmWizard).GetMethod("DeleteItem", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, New Object() {link})
+            Using boxes As New MessageBoxes(DialogResult.Yes)
+                f.toolDelete.PerformClick()
+            End Using
             Assert.Null(glMyPRJ.Pagine(key))
             Assert.False(link.IsPresent)
         Finally
             f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SkinChoice_GivesTheTilesThatSkinsColour()
+        Dim skins As String = Path.Combine(glPathCOMMON_APPDATA, "skin")
+        Dim red As String = Path.Combine(skins, "red")
+        Dim f As frmWizard = OpenRootPage()
+        Try
+            Directory.CreateDirectory(red)
+            For Each file As String In Directory.GetFiles(Path.Combine(skins, "default"))
+                IO.File.Copy(file, Path.Combine(red, Path.GetFileName(file)))
+            Next
+            IO.File.WriteAllText(Path.Combine(red, "info.txt"), IO.File.ReadAllText(Path.Combine(red, "info.txt")).Replace("name=default", "name=red").Replace("ID=1", "ID=2").Replace("backcoloritem=C06000", "backcoloritem=0000FF"))
+            f.LoadSkinDisp()
+            f.ToolcmbSkin.SelectedIndex = f.ToolcmbSkin.FindStringExact("red")
+            Assert.Equal(2, glIdSkin)
+            Assert.Equal("skin\red", glCurSkin)
+            Assert.Equal(Drawing.Color.Red.ToArgb(), f.pctItem(5).BackColor.ToArgb())
+        Finally
+            f.ToolcmbSkin.SelectedIndex = f.ToolcmbSkin.FindStringExact("default")
+            f.Dispose()
+            Directory.Delete(red, True)
         End Try
     End Sub
 

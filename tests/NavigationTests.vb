@@ -54,6 +54,29 @@ Public Class NavigationTests
     End Sub
 
     <Fact>
+    Public Sub Closing_FromTheFinishStep_WithoutSaving_KeepsThePortAndClearsTheTempFolders()
+        Dim f As frmWizard = OpenRootPage()
+        Try
+            Place(f, 0, 5)
+            f.cmdNav_Click(f.cmdNav(3), EventArgs.Empty)
+            f.cmdNav_Click(f.cmdNav(3), EventArgs.Empty)
+            Assert.Equal(0, f.fraStep(4).Left)
+            f.cmbCom.SelectedIndex = f.cmbCom.FindStringExact("COM 4")
+            Directory.CreateDirectory(Path.Combine(glPathCOMMON_APPDATA, "temp"))
+            Using boxes As New MessageBoxes(DialogResult.Yes, DialogResult.No)
+                f.cmdNav_Click(f.cmdNav(4), EventArgs.Empty)
+                Assert.Equal(2, boxes.Texts.Count)
+            End Using
+            Assert.True(f.IsDisposed)
+            Assert.Contains("COMPORT=4", IO.File.ReadAllText(Path.Combine(glPathCOMMON_APPDATA, "TiAxoluteDisplay.ini")))
+            Assert.False(Directory.Exists(Path.Combine(glPathCOMMON_APPDATA, "temp")))
+        Finally
+            glComPort = 1
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub WriteIni_ThenReadIni_KeepsPortAndRingCount()
         Dim f As New frmWizard
         Try

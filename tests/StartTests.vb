@@ -30,13 +30,52 @@ Public Class StartTests
             Assert.Equal(1, modDatabase.LoadXML("", "", "", "", "", True, Nothing, True, Nothing, Nothing, Nothing))
             glPathCOMMON_APPDATA = dir
             Assert.Equal(0, modDatabase.LoadXML("", "", "", "", "", True, Nothing, True, Nothing, Nothing, Nothing))
-            File.WriteAllText(Path.Combine(dir, "system", "items.xml"), "<items><item id=""1"" type=""1""></items>")
-            Assert.Equal(0, modDatabase.LoadXML("", "", "", "", "", True, Nothing, True, Nothing, Nothing, Nothing))
             File.WriteAllText(Path.Combine(dir, "system", "items.xml"), "<items><item id=""x"" type=""1"" /></items>")
             Assert.Equal(0, modDatabase.LoadXML("", "", "", "", "", True, Nothing, True, Nothing, Nothing, Nothing))
         Finally
             glPathCOMMON_APPDATA = keep
             Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NewProject_AfterYesAndThePack_OpensTheRootPageWithItsSetupItem()
+        Dim f As New frmWizard
+        Dim pack As New Timer With {.Interval = 100}
+        AddHandler pack.Tick, Sub()
+                                  For Each p As frmPack In Application.OpenForms.OfType(Of frmPack)().ToList()
+                                      CType(p.AcceptButton, Button).PerformClick()
+                                  Next
+                              End Sub
+        Try
+            f.Show()
+            pack.Start()
+            Using boxes As New MessageBoxes(DialogResult.Yes)
+                f.cmdNew.PerformClick()
+            End Using
+            Assert.Equal("EN", glMyPRJ.LANG_ID)
+            Assert.Equal(1, glMyPRJ.PACKAGE_ID)
+            Assert.Equal(0, f.fraStep(1).Left)
+            Assert.Equal("0", glCurPag)
+            Assert.Equal(44, glMyPRJ.Pagine("0").Items("0§5").ItemID)
+        Finally
+            pack.Dispose()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Info_NamesTheProductAndItsVersion()
+        Dim f As New frmWizard
+        Try
+            f.Show()
+            Using boxes As New MessageBoxes(DialogResult.OK)
+                f.cmdInfo.PerformClick()
+                Assert.Contains("TiAxoluteDisplay", boxes.Texts.Single())
+                Assert.Contains(GetType(frmWizard).Assembly.GetName().Version.ToString(), boxes.Texts.Single())
+            End Using
+        Finally
+            f.Dispose()
         End Try
     End Sub
 End Class

@@ -64,20 +64,20 @@ Module Wizard
     End Sub
 End Module
 
-''' <summary>While in use, answers every message box the program opens, and keeps their texts.</summary>
+''' <summary>While in use, answers the message boxes the program opens in turn (the last answer repeats), and keeps their texts.</summary>
 Public Class MessageBoxes
     Implements IDisposable
 
     Public ReadOnly Texts As New List(Of String)
     Private ReadOnly mTimer As New Timer With {.Interval = 100}
 
-    Public Sub New(ByVal answer As DialogResult)
+    Public Sub New(ByVal ParamArray answers() As DialogResult)
         AddHandler mTimer.Tick, Sub()
                                     For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
                                         If frm.GetType().Name <> "MessageBoxForm" Then Continue For
                                         Dim text As Reflection.FieldInfo = frm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                                         Texts.Add(If(text Is Nothing, frm.Text, CStr(text.GetValue(frm))))
-                                        frm.DialogResult = answer
+                                        frm.DialogResult = answers(Math.Min(Texts.Count, answers.Length) - 1)
                                     Next
                                 End Sub
         mTimer.Start()

@@ -96,7 +96,6 @@ Namespace DevExpress.XtraEditors.Repository
         Protected mLoading As Boolean
         Public Property Name() As String = ""
         Public Property BorderStyle() As Controls.BorderStyles
-        Public Property AutoHeight() As Boolean = True
         Public Property [ReadOnly]() As Boolean
         Public ReadOnly Property Appearance() As New AppearanceObject
 

@@ -172,10 +172,8 @@ Namespace DevExpress.XtraGrid.Views.Base
 
     Public Class FocusedRowChangedEventArgs
         Inherits EventArgs
-        Public ReadOnly Property PrevFocusedRowHandle() As Integer
         Public ReadOnly Property FocusedRowHandle() As Integer
-        Public Sub New(ByVal prevFocusedRowHandle As Integer, ByVal focusedRowHandle As Integer)
-            Me.PrevFocusedRowHandle = prevFocusedRowHandle
+        Public Sub New(ByVal focusedRowHandle As Integer)
             Me.FocusedRowHandle = focusedRowHandle
         End Sub
     End Class

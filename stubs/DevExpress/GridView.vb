@@ -44,7 +44,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Public Event CustomRowCellEdit As EventHandler(Of CustomRowCellEditEventArgs)
         Public Event CellValueChanging As EventHandler(Of CellValueChangedEventArgs)
-        Public Event CellValueChanged As EventHandler(Of CellValueChangedEventArgs)
         Public Event ValidatingEditor As EventHandler(Of BaseContainerValidateEditorEventArgs)
         Public Event FocusedRowChanged As EventHandler(Of FocusedRowChangedEventArgs)
         Public Event CustomDrawGroupRow As EventHandler(Of RowObjectCustomDrawEventArgs)
@@ -121,7 +120,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Sub
 
         Public Function CalcHitInfo(ByVal pt As Point) As GridHitInfo
-            Dim info As New GridHitInfo With {.HitPoint = pt}
+            Dim info As New GridHitInfo
             If mTable Is Nothing Then Return info
             Dim hit As DataGridView.HitTestInfo = mTable.HitTest(pt.X, pt.Y)
             If hit.Type = DataGridViewHitTestType.Cell Then
@@ -136,9 +135,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Private Sub SetFocused(ByVal handle As Integer)
             If handle = mFocused Then Return
-            Dim prev As Integer = mFocused
             mFocused = handle
-            RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, handle))
+            RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(handle))
         End Sub
 
         Private Shared Function FirstVisibleCell(ByVal r As DataGridViewRow) As DataGridViewCell
@@ -362,8 +360,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         ''' <summary>
         ''' A new cell value goes through ValidatingEditor (refused: the old value comes back and
-        ''' the error text shows on the cell), then CellValueChanging and CellValueChanged, and is
-        ''' written into the row's property.
+        ''' the error text shows on the cell), then CellValueChanging, and is written into
+        ''' the row's property.
         ''' </summary>
         Private Sub Table_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
             If mFilling OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
@@ -386,8 +384,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 Return
             End If
             cell.ErrorText = ""
-            Dim args As New CellValueChangedEventArgs(handle, col, check.Value)
-            RaiseEvent CellValueChanging(Me, args)
+            RaiseEvent CellValueChanging(Me, New CellValueChangedEventArgs(handle, col, check.Value))
             Dim p As Reflection.PropertyInfo = If(col.FieldName = "", Nothing, mRows(handle).GetType().GetProperty(col.FieldName))
             If p IsNot Nothing AndAlso p.CanWrite Then
                 Try
@@ -399,7 +396,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 Catch
                 End Try
             End If
-            RaiseEvent CellValueChanged(Me, args)
         End Sub
 
         ''' <summary>The ValueMember of the lookup row whose DisplayMember is shown.</summary>
@@ -480,7 +476,6 @@ End Namespace
 Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
     ''' <summary>What lies under a point of the grid.</summary>
     Public Class GridHitInfo
-        Public Property HitPoint() As Point
         Public Property RowHandle() As Integer = Integer.MinValue
         Public Property Column() As GridColumn
 
