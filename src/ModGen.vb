@@ -135,18 +135,43 @@ Module ModGen
     End Function
 
     ''' <summary>
+    ''' An INI file read whole as the Win32 calls read it: section, then key, both case-insensitive;
+    ''' the first section and key of a name count, values are trimmed and unquoted. A missing file
+    ''' reads as empty.
+    ''' </summary>
+    Public Function ParseIni(ByVal file As String) As Dictionary(Of String, Dictionary(Of String, String))
+        Dim ini As New Dictionary(Of String, Dictionary(Of String, String))(StringComparer.OrdinalIgnoreCase)
+        Dim section As Dictionary(Of String, String) = Nothing
+        For Each line As String In ReadIniLines(file)
+            Dim t As String = Trim(line)
+            Dim eq As Integer = t.IndexOf("="c)
+            If t.StartsWith("[") AndAlso t.EndsWith("]") Then
+                section = New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+                Dim name As String = t.Substring(1, t.Length - 2).Trim()
+                If Not ini.ContainsKey(name) Then ini(name) = section
+            ElseIf section IsNot Nothing AndAlso eq > 0 AndAlso Not section.ContainsKey(t.Substring(0, eq).Trim()) Then
+                Dim value As String = t.Substring(eq + 1).Trim()
+                If value.Length >= 2 AndAlso value.StartsWith("""") AndAlso value.EndsWith("""") Then value = value.Substring(1, value.Length - 2)
+                section(t.Substring(0, eq).Trim()) = value
+            End If
+        Next
+        Return ini
+    End Function
+
+    ''' <summary>The value of key in section of an INI file read by ParseIni, else lpDefault.</summary>
+    Public Function IniValue(ByVal ini As Dictionary(Of String, Dictionary(Of String, String)), ByVal section As String, ByVal key As String, ByVal lpDefault As String) As String
+        Dim s As Dictionary(Of String, String) = Nothing
+        Dim value As String = Nothing
+        If ini.TryGetValue(section, s) Then s.TryGetValue(key, value)
+        Return If(value, lpDefault)
+    End Function
+
+    ''' <summary>
     ''' Reads key of section from an INI file as the Win32 call does: copies the value (or
     ''' lpDefault) into the start of the buffer, at most nSize - 1 characters, and returns how many.
     ''' </summary>
     Public Function GetPrivateProfileString(ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByRef lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
-        Dim lines As List(Of String) = ReadIniLines(lpFileName)
-        Dim sectionEnd As Integer
-        Dim i As Integer = FindIniKey(lines, lpApplicationName, lpKeyName, sectionEnd)
-        Dim value As String = lpDefault
-        If i >= 0 Then
-            value = lines(i).Substring(lines(i).IndexOf("="c) + 1).Trim()
-            If value.Length >= 2 AndAlso value.StartsWith("""") AndAlso value.EndsWith("""") Then value = value.Substring(1, value.Length - 2)
-        End If
+        Dim value As String = IniValue(ParseIni(lpFileName), lpApplicationName, lpKeyName, lpDefault)
         If value.Length > nSize - 1 Then value = value.Substring(0, Math.Max(0, nSize - 1))
         lpReturnedString = value & Mid(lpReturnedString, value.Length + 1)
         Return value.Length

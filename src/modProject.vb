@@ -7,11 +7,9 @@ Module modProject
     Public Const PRJ_PROGRAM As String = "TiAxoluteNighterAndWhiceStation"
     Private Const PRJ_CODE As String = "YOUR_DECRYPT_CODE"
 
-    ''' <summary>Key name of section in file, read through GetPrivateProfileString.</summary>
-    Private Function Key(ByVal file As String, ByVal section As String, ByVal name As String) As String
-        Dim buffer As String = Space(1024)
-        Dim n As Integer = GetPrivateProfileString(section, name, "", buffer, 1024, file)
-        Return Strings.Left(buffer, n)
+    ''' <summary>Key name of section in an INI file read by ParseIni; "" when missing.</summary>
+    Private Function Key(ByVal ini As Dictionary(Of String, Dictionary(Of String, String)), ByVal section As String, ByVal name As String) As String
+        Return IniValue(ini, section, name, "")
     End Function
 
     ''' <summary>Writes the whole of glMyPRJ, the skin and this computer's name into file.</summary>
@@ -80,59 +78,60 @@ Module modProject
     ''' program, 2 when another computer wrote it, 1 otherwise.
     ''' </summary>
     Public Function ReadConfig(ByVal file As String, ByRef ERROUT As String) As Integer
+        Dim ini As Dictionary(Of String, Dictionary(Of String, String)) = ParseIni(file)
         Dim g As String = "GENERALE"
-        If Key(file, g, "PROGRAM") <> PRJ_PROGRAM Then
+        If Key(ini, g, "PROGRAM") <> PRJ_PROGRAM Then
             ERROUT = LoadResString(630)
             Return 0
         End If
         Dim prj As New Project
         With prj
-            .IsValidConf = CInt(Val(Key(file, g, "IsValidConf")))
-            .LANG_ID = Key(file, g, "LANG_ID")
-            .PACKAGE_ID = CInt(Val(Key(file, g, "PACKAGE_ID")))
-            .ADD_PI = CInt(Val(Key(file, g, "ADD_PI")))
-            .ADD_PE = CInt(Val(Key(file, g, "ADD_PE")))
-            .PI_SEC = Key(file, g, "PI_SEC") = "True"
-            .PI_AMPL = Key(file, g, "PI_AMPL") = "True"
-            .A_PF = CInt(Val(Key(file, g, "A_PF")))
-            .ABIL_CERCAPERSONE = CInt(Val(Key(file, g, "ABIL_CERCAPERSONE")))
-            .MODO_CERCAPERSONE = CInt(Val(Key(file, g, "MODO_CERCAPERSONE")))
-            .MASTERCLOCK = Key(file, g, "MASTERCLOCK") = "True"
+            .IsValidConf = CInt(Val(Key(ini, g, "IsValidConf")))
+            .LANG_ID = Key(ini, g, "LANG_ID")
+            .PACKAGE_ID = CInt(Val(Key(ini, g, "PACKAGE_ID")))
+            .ADD_PI = CInt(Val(Key(ini, g, "ADD_PI")))
+            .ADD_PE = CInt(Val(Key(ini, g, "ADD_PE")))
+            .PI_SEC = Key(ini, g, "PI_SEC") = "True"
+            .PI_AMPL = Key(ini, g, "PI_AMPL") = "True"
+            .A_PF = CInt(Val(Key(ini, g, "A_PF")))
+            .ABIL_CERCAPERSONE = CInt(Val(Key(ini, g, "ABIL_CERCAPERSONE")))
+            .MODO_CERCAPERSONE = CInt(Val(Key(ini, g, "MODO_CERCAPERSONE")))
+            .MASTERCLOCK = Key(ini, g, "MASTERCLOCK") = "True"
         End With
-        For n As Integer = 1 To CInt(Val(Key(file, g, "PAGES")))
+        For n As Integer = 1 To CInt(Val(Key(ini, g, "PAGES")))
             Dim ps As String = "PAGE" & n
-            Dim p As Pagina = prj.Pagine.Add(Key(file, ps, "KEY"))
-            p.KEY = Key(file, ps, "KEY")
-            p.ParentL1 = Key(file, ps, "ParentL1")
-            p.ParentL2 = Key(file, ps, "ParentL2")
-            p.ParentL3 = Key(file, ps, "ParentL3")
-            p.ParentL4 = Key(file, ps, "ParentL4")
-            p.ParentL5 = Key(file, ps, "ParentL5")
-            p.PageParent = Key(file, ps, "PageParent")
-            p.Configurated = Key(file, ps, "Configurated") = "True"
-            For m As Integer = 1 To CInt(Val(Key(file, ps, "ITEMS")))
+            Dim p As Pagina = prj.Pagine.Add(Key(ini, ps, "KEY"))
+            p.KEY = Key(ini, ps, "KEY")
+            p.ParentL1 = Key(ini, ps, "ParentL1")
+            p.ParentL2 = Key(ini, ps, "ParentL2")
+            p.ParentL3 = Key(ini, ps, "ParentL3")
+            p.ParentL4 = Key(ini, ps, "ParentL4")
+            p.ParentL5 = Key(ini, ps, "ParentL5")
+            p.PageParent = Key(ini, ps, "PageParent")
+            p.Configurated = Key(ini, ps, "Configurated") = "True"
+            For m As Integer = 1 To CInt(Val(Key(ini, ps, "ITEMS")))
                 Dim its As String = "PAGE" & n & "_ITEM" & m
-                Dim i As Item = p.Items.Add(Key(file, its, "Key"))
-                i.Key = Key(file, its, "Key")
-                i.ItemID = CInt(Val(Key(file, its, "ItemID")))
-                i.ItemType = CInt(Val(Key(file, its, "ItemType")))
-                i.Descri = Key(file, its, "Descri")
-                i.IsPresent = Key(file, its, "IsPresent") = "True"
-                i.IsConfigurable = Key(file, its, "IsConfigurable") = "True"
-                i.PageLink = CInt(Val(Key(file, its, "PageLink")))
-                i.ItemBitmap = Key(file, its, "ItemBitmap")
-                i.ItemBitmapEnum = Key(file, its, "ItemBitmapEnum")
-                i.EnumItem = CInt(Val(Key(file, its, "EnumItem")))
-                For k As Integer = 1 To CInt(Val(Key(file, its, "PROPS")))
-                    Dim mp As MyProperty = i.MyProperties.Add(Key(file, its, "PROP" & k & "_KEY"))
-                    mp.KEY = Key(file, its, "PROP" & k & "_KEY")
-                    mp.Value = Convert.ChangeType(Key(file, its, "PROP" & k & "_VALUE"), Type.GetType("System." & Key(file, its, "PROP" & k & "_TYPE")))
+                Dim i As Item = p.Items.Add(Key(ini, its, "Key"))
+                i.Key = Key(ini, its, "Key")
+                i.ItemID = CInt(Val(Key(ini, its, "ItemID")))
+                i.ItemType = CInt(Val(Key(ini, its, "ItemType")))
+                i.Descri = Key(ini, its, "Descri")
+                i.IsPresent = Key(ini, its, "IsPresent") = "True"
+                i.IsConfigurable = Key(ini, its, "IsConfigurable") = "True"
+                i.PageLink = CInt(Val(Key(ini, its, "PageLink")))
+                i.ItemBitmap = Key(ini, its, "ItemBitmap")
+                i.ItemBitmapEnum = Key(ini, its, "ItemBitmapEnum")
+                i.EnumItem = CInt(Val(Key(ini, its, "EnumItem")))
+                For k As Integer = 1 To CInt(Val(Key(ini, its, "PROPS")))
+                    Dim mp As MyProperty = i.MyProperties.Add(Key(ini, its, "PROP" & k & "_KEY"))
+                    mp.KEY = Key(ini, its, "PROP" & k & "_KEY")
+                    mp.Value = Convert.ChangeType(Key(ini, its, "PROP" & k & "_VALUE"), Type.GetType("System." & Key(ini, its, "PROP" & k & "_TYPE")))
                 Next
             Next
         Next
         glMyPRJ = prj
-        glIdSkin = CInt(Val(Key(file, g, "IDSKIN")))
-        If Key(file, g, "COMPUTER") <> System.Environment.MachineName Then Return 2
+        glIdSkin = CInt(Val(Key(ini, g, "IDSKIN")))
+        If Key(ini, g, "COMPUTER") <> System.Environment.MachineName Then Return 2
         Return 1
     End Function
 
