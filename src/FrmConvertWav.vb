@@ -14,6 +14,7 @@ Friend Class FrmConvertWav
 
     Private Const WAVE_FORMAT_PCM As Short = 1
     Private Const FreqWavOut As Integer = 22050
+    Private Const FreqSegment As Integer = 11025
     Const LengthWav As Double = 5.5
 
     Public Sub New()
@@ -48,7 +49,7 @@ Friend Class FrmConvertWav
         Get
             If m_vb6FormDefInstance Is Nothing OrElse m_vb6FormDefInstance.IsDisposed Then
                 m_InitializingDefInstance = True
-                m_vb6FormDefInstance = New System.Windows.Forms.Form()
+                m_vb6FormDefInstance = New FrmConvertWav()
                 m_InitializingDefInstance = False
             End If
             DefInstance = m_vb6FormDefInstance
@@ -180,8 +181,8 @@ Friend Class FrmConvertWav
     End Sub
 
     Private Sub WaveExCtrl1_OnPositionChange(ByVal Sender As System.Object, ByVal e As TAPIEx.WaveExNet.OnPositionChangeArgs) Handles WaveExCtrl1.OnPositionChange
-        ' Sample counts divided by 22050 give seconds: 44100 shows as 2.00.
-        lblPlay.Text = Format(e.NewPosition / FreqWavOut, "0.00") & "/" & Format(WaveExCtrl1.PlayTotalSamples / FreqWavOut, "0.00")
+        ' Only the segment is played, at FreqSegment: sample counts divided by 11025 give seconds.
+        lblPlay.Text = Format(e.NewPosition / FreqSegment, "0.00") & "/" & Format(WaveExCtrl1.PlayTotalSamples / FreqSegment, "0.00")
     End Sub
 
     Private Sub FrmConvertWav_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -328,7 +329,7 @@ Friend Class FrmConvertWav
 
     Private Function MakeWaveSegment(ByVal FileTot As String, ByVal Position As Double, ByRef FileSegment As String) As Boolean
 
-        Dim fs As System.IO.FileStream
+        Dim fs, fsNew As System.IO.FileStream
         Try
             Dim bytes() As Byte
             Dim databyte() As Byte
@@ -351,7 +352,7 @@ Friend Class FrmConvertWav
             Dim LenData As Integer
             ' 242550 bytes is LengthWav seconds: 5.5 * 22050 * 2. A shorter tail is cut so that
             ' the copy from PosByte + 46 stays inside the buffer.
-            If PosByte + 242550 <= bytes.Length Then
+            If PosByte + 46 + 242550 <= bytes.Length Then
                 LenData = 242550
             Else
                 LenData = bytes.Length - PosByte - 46
@@ -379,7 +380,7 @@ Friend Class FrmConvertWav
             'nuovo  wav-header
             With MyNewFormat
                 .lRiff = 1179011410
-                .lFileSize = databyte.Length + 124
+                .lFileSize = databyte.Length + 36
                 .lWave = 1163280727
                 .lFormat = 544501094
                 .lFormatLength = 16
@@ -395,7 +396,7 @@ Friend Class FrmConvertWav
             Dim NewFileName As String = Directory.GetParent(FileTot).ToString & "\" & "TMP_" & lccFileNameSegmentTest
 
             If File.Exists(NewFileName) Then File.Delete(NewFileName)
-            Dim fsNew As System.IO.FileStream = New System.IO.FileStream(NewFileName, IO.FileMode.Create)
+            fsNew = New System.IO.FileStream(NewFileName, IO.FileMode.Create)
 
             Dim Header(Marshal.SizeOf(MyNewFormat) - 1) As Byte 'byte array of correct size for new header
 
@@ -434,6 +435,7 @@ Friend Class FrmConvertWav
             End If
 
         Catch exc As Exception
+            If fsNew IsNot Nothing Then fsNew.Close()
             MsgBox(exc.Message, MsgBoxStyle.Critical, LoadResString(10))
             Return False
         End Try
@@ -502,6 +504,8 @@ Friend Class FrmConvertWav
             ' Input is the largest distance of any sample from the mean. The next loop divides by
             ' it so that this sample ends one unit from the mean.
             If Sup > Inf Then Input = Sup Else Input = Inf
+            ' A silent or constant segment has no distance to scale by and is left as it is.
+            If Input = 0 Then Input = 1
 
 
             For x = AUDIODB.GetLowerBound(0) To AUDIODB.GetUpperBound(0)
@@ -521,6 +525,7 @@ Friend Class FrmConvertWav
             Dim Interval As Integer
 
             Interval = 0
+            Tempo = 0
             ' RMS over windows of 220 samples that start 20 samples apart. TEMPOArr keeps the
             ' largest; the last window is cut at the end of the array.
             Do
@@ -532,7 +537,7 @@ Friend Class FrmConvertWav
                     LimiterNOrM = True
                 End If
                 For x = LowerLoop To UpperLoop
-                    Tempo += (AUDIODB(x) + Av) ^ 2
+                    Tempo += (AUDIODB(x) - Av) ^ 2
                 Next
 
                 nSumAll = Sqrt(Tempo / (UpperLoop - LowerLoop + 1))

@@ -94,7 +94,8 @@ Partial Friend Class frmWizard
             myProp = myItem.MyProperties("CENTRALET_" & nZO & "_ID")
             If myProp Is Nothing Then myProp = myItem.MyProperties.Add("CENTRALET_" & nZO & "_ID")
             myProp.KEY = "CENTRALET_" & nZO & "_ID"
-            myProp.Value = nZO
+            ' Each unit takes a block of four IDs, its own and its zones': unit 2 gets ID 5.
+            myProp.Value = (nZO - 1) * 4 + 1
 
             ' Each new central unit gets three zones, all enabled.
             For i As Integer = 1 To 3
@@ -102,16 +103,15 @@ Partial Friend Class frmWizard
                 myProp = myItem.MyProperties("CENTRALET_" & nZO & "_ZONE_" & i & "_DESCRI")
                 If myProp Is Nothing Then myProp = myItem.MyProperties.Add("CENTRALET_" & nZO & "_ZONE_" & i & "_DESCRI")
                 myProp.KEY = "CENTRALET_" & nZO & "_ZONE_" & i & "_DESCRI"
-                ' The addition is done before the text is joined, so the label number is i + nZO;
-                ' for nZO = 2 the zones are numbered 3, 4 and 5.
-                myProp.Value = LoadResString(616) & " " & i + nZO
+                ' Zone i is numbered unit ID + i; for nZO = 2 the zones are numbered 6, 7 and 8.
+                myProp.Value = LoadResString(616) & " " & (nZO - 1) * 4 + 1 + i
 
                 myProp = Nothing
                 myProp = myItem.MyProperties("CENTRALET_" & nZO & "_ZONE_" & i & "_ID")
                 If myProp Is Nothing Then myProp = myItem.MyProperties.Add("CENTRALET_" & nZO & "_ZONE_" & i & "_ID")
                 myProp.KEY = "CENTRALET_" & nZO & "_ZONE_" & i & "_ID"
                 ' Zone IDs follow the same sum as the labels.
-                myProp.Value = i + nZO
+                myProp.Value = (nZO - 1) * 4 + 1 + i
 
                 myProp = Nothing
                 myProp = myItem.MyProperties("CENTRALET_" & nZO & "_ZONE_" & i & "_ABIL")
@@ -154,6 +154,7 @@ Partial Friend Class frmWizard
 
         Dim myFFont As System.Drawing.Font = myF.AppearanceDropDown.Font
         myFFont = New Font(myFFont.Name, 10, myFFont.Style)
+        myF.AppearanceDropDown.Font = myFFont
 
         myF.DropDownRows = 5.0
 

@@ -420,9 +420,9 @@ Partial Friend Class frmWizard
                 e.RepositoryItem = myLookUp
                 Dim myRing As Ring
                 ' Whether Play is enabled is decided here, from whether the focused ring's
-                ' file is present in the temporary folder.
+                ' file is present in the temporary folder; during a preview it stays disabled.
                 myRing = TryCast(grdViewRing.GetRow(grdViewRing.FocusedRowHandle), Ring)
-                If Not myRing.FileName = "" Then
+                If Not myRing.FileName = "" And Not Wait4Play Then
                     If File.Exists(glPathCOMMON_APPDATA & "\tmpRingsPrj\" & myRing.FileName) Then
                         cmdPlay.Enabled = True
                     Else

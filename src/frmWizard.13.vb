@@ -22,9 +22,9 @@ Partial Friend Class frmWizard
         ACTSavePrjRings()
     End Sub
     Private Sub cmdOpenPrjRing_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOpenPrjRing.Click
-        ' Offers to save unsaved rings and empties tmpRingsPrj before the chosen file is loaded
-        ' into it.
-        ACTdNewPrjRing()
+        ' Offers to save unsaved rings. tmpRingsPrj is emptied only once a file is chosen, so
+        ' cancelling keeps the current rings' files.
+        ACTdNewPrjRing(False)
         ACTOpenPrjRings()
         LoadPropRings()
     End Sub
@@ -111,7 +111,7 @@ Partial Friend Class frmWizard
             End If
         End With
     End Sub
-    Private Sub ACTdNewPrjRing()
+    Private Sub ACTdNewPrjRing(Optional ByVal EmptyFolder As Boolean = True)
         Dim resp As Integer
         Dim i As Integer
         Dim files() As String
@@ -123,7 +123,7 @@ Partial Friend Class frmWizard
         ' Converting True to Int32 gives -1, and the comparison with True on the next line matches
         ' only -1.
         resp = CType(Directory.Exists(glPathCOMMON_APPDATA & "\tmpRingsPrj"), Int32)
-        If resp = True Then
+        If resp = True And EmptyFolder Then
             files = Directory.GetFiles(glPathCOMMON_APPDATA & "\tmpRingsPrj")
             For i = LBound(files) To UBound(files)
                 File.Delete(files(i))

@@ -50,27 +50,27 @@ Partial Friend Class frmWizard
                     temp = Space(255)
                     lRet = Len(temp)
                     nCount = GetPrivateProfileString("SKIN", "KEY", "", temp, lRet, arr(nloop) & "\info.txt")
-                    If nCount > 0 Then AppSkin = Strings.Left(temp, nCount)
+                    AppSkin = Strings.Left(temp, nCount)
                     ' The KEY comparison ignores case. Folders with a different KEY are skipped.
                     If UCase(AppSkin) = UCase("TiAxoluteNighterAndWhiceStation") Then
                         temp = Space(255)
                         lRet = Len(temp)
                         nCount = GetPrivateProfileString("SKIN", "binFile", "", temp, lRet, arr(nloop) & "\info.txt")
-                        If nCount > 0 Then AppBinFile = Strings.Left(temp, nCount)
+                        AppBinFile = Strings.Left(temp, nCount)
                         temp = Space(255)
                         lRet = Len(temp)
                         nCount = GetPrivateProfileString("SKIN", "name", "", temp, lRet, arr(nloop) & "\info.txt")
-                        If nCount > 0 Then AppSkinName = Strings.Left(temp, nCount)
+                        AppSkinName = Strings.Left(temp, nCount)
                         temp = Space(255)
                         lRet = Len(temp)
                         nCount = GetPrivateProfileString("SKIN", "ID", "", temp, lRet, arr(nloop) & "\info.txt")
                         ' Val reads only the leading number, so "12abc" gives 12 and a non-numeric
                         ' value gives 0.
-                        If nCount > 0 Then AppSkinID = CInt(Val(Strings.Left(temp, nCount)))
+                        AppSkinID = CInt(Val(Strings.Left(temp, nCount)))
                         temp = Space(255)
                         lRet = Len(temp)
                         nCount = GetPrivateProfileString("SKIN", "filenum", "", temp, lRet, arr(nloop) & "\info.txt")
-                        If nCount > 0 Then AppNumFile = CInt(Val(Strings.Left(temp, nCount)))
+                        AppNumFile = CInt(Val(Strings.Left(temp, nCount)))
                         NumFile = 0
 
                         files = Directory.GetFiles(arr(nloop))
@@ -92,9 +92,9 @@ Partial Friend Class frmWizard
                             AppBinFile = ""
                         End If
 
-                        ' A skin is listed only if it has at least filenum GIF images, an ID below
-                        ' 100 and an existing bin file.
-                        If NumFile >= AppNumFile And UCase(AppSkinName) = UCase(New FileInfo(files(i)).Name.ToString) And AppSkinID < 100 And AppBinFile <> "" Then
+                        ' A skin is listed only if it has at least filenum GIF images, the name of its
+                        ' folder, an ID below 100 and an existing bin file.
+                        If NumFile >= AppNumFile And UCase(AppSkinName) = UCase(New FileInfo(arr(nloop)).Name.ToString) And AppSkinID < 100 And AppBinFile <> "" Then
                             InsertGoodRecord = ToolcmbSkin.Items.Add(New Microsoft.VisualBasic.Compatibility.VB6.ListBoxItem(AppSkinName, AppSkinID))
                             ' If no listed skin matches glIdSkin, nothing is selected, because the
                             ' list was cleared at the start.

@@ -515,7 +515,8 @@ Partial Friend Class frmWizard
     End Function
 	''' <summary>
 	''' If the current page has no unconfigured child, the search climbs to the page that links to
-	''' it and tries that page's children. It gives up at page "0".
+	''' it and tries that page's children. It gives up at page "0" or at a page that no page
+	''' links to.
 	''' </summary>
 	Public Function GetNextPage(ByRef Curpage As String) As String'UPGRADE_WARNING: 'Return' has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="2EED02CB-5C0E-4DC1-AE94-4FAA3A30F51A"'
         Dim Tmp As String
@@ -542,6 +543,8 @@ Partial Friend Class frmWizard
                             tCP = NtCP
                         End If
                     End If
+                Else
+                    Exit Do
                 End If
             Loop
 
@@ -576,6 +579,8 @@ Partial Friend Class frmWizard
                             tCP = NtCP
                         End If
                     End If
+                Else
+                    Exit Do
                 End If
             Loop
 
@@ -598,7 +603,7 @@ Partial Friend Class frmWizard
             Gg = 0
             For Each A In PP.Items
                 Gg = Gg + 1
-                If A.PageLink = Curpage Then
+                If A.PageLink <> 0 And A.PageLink = Curpage Then
                     GetPageFromPageLink = PP.KEY
                     Iindex = Gg
                     Exit Function

@@ -248,16 +248,16 @@ Partial Friend Class frmWizard
 
                             pctItem.Item(i).BackColor = System.Drawing.ColorTranslator.FromOle(glColorItem)
                             pctItem.Item(i).BackgroundImageLayout = ImageLayout.None
+                            pctItem.Item(i).BackgroundImage.Dispose()
+                            pctItem.Item(i).BackgroundImage = Nothing
                             pctItem.Item(i).BackgroundImage = Image.FromFile(glPathCOMMON_APPDATA & "\" & glCurSkin & "\" & nextitem.ItemBitmapEnum)
 
                             lblItem.Item(i).Text = nextitem.Descri
 
-                            ' Centres the label vertically on its tile using whole-twip division.
+                            ' Centres the label on its tile using whole-twip division.
                             ' Example: a 900-twip tile and a 300-twip label give Top 300 twips.
                             lblItem.Item(i).Top = VB6.TwipsToPixelsY((VB6.PixelsToTwipsY(pctItem.Item(i).Height) - VB6.PixelsToTwipsY(lblItem.Item(i).Height)) \ 2)
-                            ' This is the same 10000-twip offset PreConfigAPP gives every label,
-                            ' so showing the label does not move it.
-                            lblItem.Item(i).Left = VB6.TwipsToPixelsX(10000)
+                            lblItem.Item(i).Left = VB6.TwipsToPixelsX((VB6.PixelsToTwipsX(pctItem.Item(i).Width) - VB6.PixelsToTwipsX(lblItem.Item(i).Width)) \ 2)
 
                             lblItem.Item(i).Visible = True
 

@@ -281,7 +281,7 @@ Partial Friend Class frmWizard
                         SetRight2Left(frmPrj)
                         VB6.ShowForm(frmPrj, 1, Me)
                         Dim itm As Microsoft.VisualBasic.Compatibility.VB6.ListBoxItem
-                        For i = 0 To ToolcmbSkin.Items.Count
+                        For i = 0 To ToolcmbSkin.Items.Count - 1
                             itm = ToolcmbSkin.Items.Item(i)
                             If glIdSkin = itm.ItemData Then
                                 ToolcmbSkin.SelectedIndex = i

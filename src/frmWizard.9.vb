@@ -80,6 +80,7 @@ Partial Friend Class frmWizard
                 Dim MyFont As Font
                 MyFont = .Font
                 MyFont = New Font(MyFont.Name, 10, MyFont.Style)
+                .Font = MyFont
             End With
 
 
@@ -917,9 +918,9 @@ Partial Friend Class frmWizard
 
 
                                 If UCase(glMyPRJ.LANG_ID) = "AR" Then
-                                    RIT.MaxLength = 18
+                                    RBE.MaxLength = 18
                                 Else
-                                    RIT.MaxLength = 20
+                                    RBE.MaxLength = 20
                                 End If
                                 .RepositoryItem = RBE
                                 ' Ordine 3, 4 and 5 place the three zones after the unit's name
@@ -1377,7 +1378,7 @@ Partial Friend Class frmWizard
                         ' Both spellings of the key are accepted and treated the same way.
                         Case "CONF_A_PF", "CONF_A-PF"
                             Select Case I.ItemID
-                                Case 5, 6, 14, 51, 52 'Switch controllo servizi / Allarme generale / Attuatore
+                                Case 5, 6, 51, 52 'Switch controllo servizi / Allarme generale
                                     MyProp.Category = LoadResString(18)
                                     MyProp.CatOrdine = 20
                                     MyProp.Text = LoadResString(32)
@@ -1448,12 +1449,10 @@ Partial Friend Class frmWizard
                                     MyProp.RepositoryItem = EditRepositoryC
                                     MyProp.Ordine = 10
                                     myPRPArr.Add(MyProp)
-                                ' CatOrdine is not set in this case, so the property keeps
-                                ' whatever CatOrdine it already had.
                                 Case 14
                                     'Attuatore generale
                                     MyProp.Category = LoadResString(41)
-
+                                    MyProp.CatOrdine = 30
                                     MyProp.Text = LoadResString(36)
                                     MyProp.Help = LoadResString(269)
                                     MyProp.Visible = True

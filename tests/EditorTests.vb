@@ -17,6 +17,7 @@ Public Class EditorTests
             Assert.Equal(1, i.MyProperties("NUMERO_SCENARIO").Value)
             Assert.Equal(0, glItemSelect)
             Assert.Equal("Services switch", f.lblDisplay.Text)
+            Assert.InRange(f.lblItem(0).Left, 0, f.pctItem(0).Width - f.lblItem(0).Width)
             Assert.True(f.cmdNav(3).Enabled)
         Finally
             f.Dispose()
@@ -69,14 +70,18 @@ Public Class EditorTests
     Public Sub SkinChoice_GivesTheTilesThatSkinsColour()
         Dim skins As String = Path.Combine(glPathCOMMON_APPDATA, "skin")
         Dim red As String = Path.Combine(skins, "red")
+        Dim copy As String = Path.Combine(skins, "copy")
         Dim f As frmWizard = OpenRootPage()
         Try
-            Directory.CreateDirectory(red)
-            For Each file As String In Directory.GetFiles(Path.Combine(skins, "default"))
-                IO.File.Copy(file, Path.Combine(red, Path.GetFileName(file)))
+            For Each folder As String In {red, copy}
+                Directory.CreateDirectory(folder)
+                For Each file As String In Directory.GetFiles(Path.Combine(skins, "default"))
+                    IO.File.Copy(file, Path.Combine(folder, Path.GetFileName(file)))
+                Next
             Next
             IO.File.WriteAllText(Path.Combine(red, "info.txt"), IO.File.ReadAllText(Path.Combine(red, "info.txt")).Replace("name=default", "name=red").Replace("ID=1", "ID=2").Replace("backcoloritem=C06000", "backcoloritem=0000FF"))
             f.LoadSkinDisp()
+            Assert.Equal(1, f.ToolcmbSkin.Items.Cast(Of Object).Count(Function(s) s.ToString() = "default"))
             f.ToolcmbSkin.SelectedIndex = f.ToolcmbSkin.FindStringExact("red")
             Assert.Equal(2, glIdSkin)
             Assert.Equal("skin\red", glCurSkin)
@@ -85,6 +90,7 @@ Public Class EditorTests
             f.ToolcmbSkin.SelectedIndex = f.ToolcmbSkin.FindStringExact("default")
             f.Dispose()
             Directory.Delete(red, True)
+            Directory.Delete(copy, True)
         End Try
     End Sub
 
@@ -103,6 +109,23 @@ Public Class EditorTests
             Assert.Equal("Hall", i.MyProperties("DESCRI").Value)
             EditProperty(props, "NUMERO_SCENARIO", "12")
             Assert.Equal(12, CInt(i.MyProperties("NUMERO_SCENARIO").Value))
+            Dim actuator As MyProperty = Place(f, 1, 14).MyProperties("CONF_A_PF")
+            Assert.Equal(LoadResString(41), actuator.Category)
+            Assert.Equal(30, actuator.CatOrdine)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TechnicalUnits_ASecondUnitTakesItsOwnZones_WithNamesOfLimitedLength()
+        Dim f As frmWizard = OpenRootPage()
+        Try
+            Dim i As Item = Place(f, 0, 50)
+            f.cmdAddCentraleT.PerformClick()
+            Assert.Equal(5, i.MyProperties("CENTRALET_2_ID").Value)
+            Assert.Equal(New Integer() {2, 3, 4, 6, 7, 8}, (From u In {1, 2} From z In {1, 2, 3} Select CInt(i.MyProperties("CENTRALET_" & u & "_ZONE_" & z & "_ID").Value)).ToArray())
+            Assert.Equal(20, CType(ValueCell(Grid(f, "PRPProp"), "CENTRALET_2_ZONE_1_DESCRI"), DataGridViewTextBoxCell).MaxInputLength)
         Finally
             f.Dispose()
         End Try

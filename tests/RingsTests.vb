@@ -109,6 +109,24 @@ Public Class RingStepsTests
             Assert.Equal("Ring " & n, r.Description)
             Assert.Equal(New Byte() {CByte(n), 0, CByte(n)}, IO.File.ReadAllBytes(Path.Combine(folder, r.FileName)))
         Next
+        Dim wizard As New frmWizard
+        Dim cancel As New Timer With {.Interval = 100}
+        AddHandler cancel.Tick, Sub()
+                                    For Each d As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o IsNot wizard).ToList()
+                                        d.DialogResult = DialogResult.Cancel
+                                    Next
+                                End Sub
+        Try
+            wizard.Show()
+            wizard.cmdRing.PerformClick()
+            Assert.True(LoadPrjRing(jtr, msg), msg)
+            cancel.Start()
+            wizard.cmdOpenPrjRing.PerformClick()
+            Assert.Equal(New Byte() {1, 0, 1}, IO.File.ReadAllBytes(Path.Combine(folder, "r1.wav")))
+        Finally
+            cancel.Dispose()
+            wizard.Dispose()
+        End Try
         Assert.False(LoadPrjRing(Path.Combine(folder, "r1.wav"), msg))
         IO.File.Delete(jtr)
     End Sub

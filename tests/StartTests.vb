@@ -16,6 +16,7 @@ Public Class StartTests
             Assert.Equal("default", f.ToolcmbSkin.Items(0).ToString())
             Assert.False(f.cmdNav(2).Enabled)
             Assert.True(TiAxoluteDisplay.My.MyApplication.glFirstLoad)
+            Assert.False(f.TableLayoutPanel4.IsDisposed)
         Finally
             f.Dispose()
         End Try

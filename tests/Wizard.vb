@@ -28,7 +28,7 @@ Module Wizard
     End Function
 
     ''' <summary>The value cell of the grid's row whose property KEY is key.</summary>
-    Private Function ValueCell(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal key As String) As DataGridViewCell
+    Public Function ValueCell(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal key As String) As DataGridViewCell
         Dim table As DataGridView = grid.Controls.OfType(Of DataGridView)().First()
         Dim col As Integer = -1
         For Each c As DataGridViewColumn In table.Columns

@@ -292,10 +292,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 cell = New DataGridViewImageCell With {.ImageLayout = DataGridViewImageCellLayout.Zoom}
                 If value Is Nothing Then value = NoImage
             Else
-                Dim text As New DataGridViewTextBoxCell
-                If TypeOf item Is RepositoryItemTextEdit AndAlso CType(item, RepositoryItemTextEdit).MaxLength > 0 Then text.MaxInputLength = CType(item, RepositoryItemTextEdit).MaxLength
-                cell = text
+                cell = New DataGridViewTextBoxCell
             End If
+            If TypeOf cell Is DataGridViewTextBoxCell AndAlso TypeOf item Is RepositoryItemTextEdit AndAlso CType(item, RepositoryItemTextEdit).MaxLength > 0 Then CType(cell, DataGridViewTextBoxCell).MaxInputLength = CType(item, RepositoryItemTextEdit).MaxLength
             cell.Value = value
             If readOnlyView OrElse Not col.IsEditable() Then cell.ReadOnly = True
             Return cell
