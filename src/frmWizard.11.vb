@@ -95,7 +95,8 @@ Partial Friend Class frmWizard
             If myProp Is Nothing Then myProp = myItem.MyProperties.Add("CENTRALET_" & nZO & "_ID")
             myProp.KEY = "CENTRALET_" & nZO & "_ID"
             ' Each unit takes a block of four IDs, its own and its zones': unit 2 gets ID 5.
-            myProp.Value = (nZO - 1) * 4 + 1
+            Dim nID As Integer = (nZO - 1) * 4 + 1
+            myProp.Value = nID
 
             ' Each new central unit gets three zones, all enabled.
             For i As Integer = 1 To 3
@@ -104,14 +105,14 @@ Partial Friend Class frmWizard
                 If myProp Is Nothing Then myProp = myItem.MyProperties.Add("CENTRALET_" & nZO & "_ZONE_" & i & "_DESCRI")
                 myProp.KEY = "CENTRALET_" & nZO & "_ZONE_" & i & "_DESCRI"
                 ' Zone i is numbered unit ID + i; for nZO = 2 the zones are numbered 6, 7 and 8.
-                myProp.Value = LoadResString(616) & " " & (nZO - 1) * 4 + 1 + i
+                myProp.Value = LoadResString(616) & " " & nID + i
 
                 myProp = Nothing
                 myProp = myItem.MyProperties("CENTRALET_" & nZO & "_ZONE_" & i & "_ID")
                 If myProp Is Nothing Then myProp = myItem.MyProperties.Add("CENTRALET_" & nZO & "_ZONE_" & i & "_ID")
                 myProp.KEY = "CENTRALET_" & nZO & "_ZONE_" & i & "_ID"
                 ' Zone IDs follow the same sum as the labels.
-                myProp.Value = (nZO - 1) * 4 + 1 + i
+                myProp.Value = nID + i
 
                 myProp = Nothing
                 myProp = myItem.MyProperties("CENTRALET_" & nZO & "_ZONE_" & i & "_ABIL")
