@@ -62,14 +62,12 @@ Friend Class FrmConvertWav
 
     Private Sub BnPlay_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BnPlay.Click
         Dim lcSegFILE As String = ""
-        Dim Errore As Long
+        Dim SegmentMade As Boolean
         Try
 
-            ' MakeWaveSegment returns a Boolean, and True stored in a Long becomes -1, so -1 means
-            ' the segment was made.
-            Errore = MakeWaveSegment(lcFileTest, TrackBarControl1.Value, lcSegFILE)
+            SegmentMade = MakeWaveSegment(lcFileTest, TrackBarControl1.Value, lcSegFILE)
 
-            If Errore = -1 Then
+            If SegmentMade Then
                 WaveExCtrl1.Play(lcSegFILE)
                 WaveExCtrl1.PlayPaused = False
             End If
@@ -80,7 +78,7 @@ Friend Class FrmConvertWav
         End Try
 
         ' While playing, only Stop stays enabled. OnPlayDone or Stop enable the others again.
-        If Errore = -1 Then 'OK
+        If SegmentMade Then 'OK
             BnStop.Enabled = True
             cmdExit.Enabled = Not BnStop.Enabled
             BnPlay.Enabled = Not BnStop.Enabled
@@ -193,7 +191,7 @@ Friend Class FrmConvertWav
         End If
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmConvertWav_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             VolumeView.Source = WaveExCtrl1
         Catch exc As Exception
@@ -227,8 +225,8 @@ Friend Class FrmConvertWav
 
         ' The segment is rebuilt on every move of the track bar, so Play, Save and CD always use
         ' the current start second.
-        Dim Errore As Long = MakeWaveSegment(lcFileTest, TrackBarControl1.Value, lcSegFILE)
-        If Errore = -1 Then
+        Dim SegmentMade As Boolean = MakeWaveSegment(lcFileTest, TrackBarControl1.Value, lcSegFILE)
+        If SegmentMade Then
             BnPlay.Enabled = 1
             BnStop.Enabled = 0
             cmdExit.Enabled = 1
@@ -347,7 +345,7 @@ Friend Class FrmConvertWav
             ' At least 44100 bytes (one second at this rate) must remain after the start,
             ' otherwise no segment is made and False is returned.
             If PosByte + 44100 > bytes.Length Then
-                Return 0
+                Return False
             End If
             Dim LenData As Integer
             ' 242550 bytes is LengthWav seconds: 5.5 * 22050 * 2. A shorter tail is cut so that
@@ -369,13 +367,13 @@ Friend Class FrmConvertWav
             Dim MyNewFormat As sFileHeader
             Dim Canali As Integer
             Dim SampleSize As Integer
-            Dim BaudRate As Integer
+            Dim BytesPerSec As Integer
             Dim BitPerSample As Integer
 
             BitPerSample = 16
             Canali = 1 'mono
             SampleSize = Canali * BitPerSample / 8
-            BaudRate = FreqWavOut * SampleSize
+            BytesPerSec = FreqWavOut * SampleSize
 
             'nuovo  wav-header
             With MyNewFormat
@@ -384,10 +382,10 @@ Friend Class FrmConvertWav
                 .lWave = 1163280727
                 .lFormat = 544501094
                 .lFormatLength = 16
-                .wFormatTag = 1
+                .wFormatTag = WAVE_FORMAT_PCM
                 .nChannels = Canali
                 .nSamplesPerSec = FreqWavOut
-                .nAvgBytesPerSec = BaudRate
+                .nAvgBytesPerSec = BytesPerSec
                 .nBlockAlign = SampleSize
                 .wBitsPerSample = BitPerSample
                 .lType = 1635017060
@@ -400,10 +398,10 @@ Friend Class FrmConvertWav
 
             Dim Header(Marshal.SizeOf(MyNewFormat) - 1) As Byte 'byte array of correct size for new header
 
-            Dim MyNewSTRU As IntPtr = Marshal.AllocHGlobal(Marshal.SizeOf(MyNewFormat))
-            Marshal.StructureToPtr(MyNewFormat, MyNewSTRU, True)
-            Marshal.Copy(MyNewSTRU, Header, 0, Marshal.SizeOf(MyNewFormat))
-            Marshal.FreeHGlobal(MyNewSTRU)
+            Dim HeaderPtr As IntPtr = Marshal.AllocHGlobal(Marshal.SizeOf(MyNewFormat))
+            Marshal.StructureToPtr(MyNewFormat, HeaderPtr, True)
+            Marshal.Copy(HeaderPtr, Header, 0, Marshal.SizeOf(MyNewFormat))
+            Marshal.FreeHGlobal(HeaderPtr)
 
 
             If NormalizeSample(databyte, ERROUT) Then
@@ -450,9 +448,8 @@ Friend Class FrmConvertWav
         ' The upper bound is B.Length / 2, so these arrays hold one element more than there are
         ' samples.
         Dim Audio() As Short = New Short((B.Length / 2)) {}
-        Dim AUDIODB() As Double = New Double((B.Length / 2)) {}
+        Dim AudioScaled() As Double = New Double((B.Length / 2)) {}
         Dim Av As Double
-        Dim AvAudio As Double
         Dim x As Integer
 
         Dim Att As Double = 5
@@ -460,11 +457,11 @@ Friend Class FrmConvertWav
         Dim DefaultPower As Double
 
         Try
-            Dim Tempo As Double
-            Dim nSumAll As Double
-            Dim TEMPOArr As Double
-            Dim PedestalVal As Double
-            Dim LimiterNOrM As Boolean
+            Dim Temp As Double
+            Dim RMS As Double
+            Dim MaxRMS As Double
+            Dim Sample As Double
+            Dim LastWindow As Boolean
             Dim LowerLoop As Integer
             Dim UpperLoop As Integer
             DefaultPower = 6
@@ -473,98 +470,97 @@ Friend Class FrmConvertWav
 
             Buffer.BlockCopy(B, 0, Audio, 0, B.Length)
 
-            For x = AUDIODB.GetLowerBound(0) To AUDIODB.GetUpperBound(0)
+            For x = AudioScaled.GetLowerBound(0) To AudioScaled.GetUpperBound(0)
                 ' Scales samples to the range -1 to 1; -32768 maps to -1.
-                AUDIODB(x) = Audio(x) / 32768
+                AudioScaled(x) = Audio(x) / 32768
             Next
-            Dim Asse As Integer
+            Dim nSamples As Integer
 
 
-            Dim Input As Double
+            Dim MaxDistance As Double
             Dim min As Double = 1 ''incredibly high peak
             Dim Max2 As Double = -1 ''That's right, they start off bad.
-            For x = AUDIODB.GetLowerBound(0) To AUDIODB.GetUpperBound(0)
+            For x = AudioScaled.GetLowerBound(0) To AudioScaled.GetUpperBound(0)
 
-                If AUDIODB(x) < min Then min = AUDIODB(x)
-                If AUDIODB(x) > Max2 Then Max2 = AUDIODB(x)
+                If AudioScaled(x) < min Then min = AudioScaled(x)
+                If AudioScaled(x) > Max2 Then Max2 = AudioScaled(x)
 
-                Asse += 1
+                nSamples += 1
 
 
-                Av += AUDIODB(x)
-                AvAudio += Audio(x)
+                Av += AudioScaled(x)
             Next
 
-            Dim Inf, Sup As Double
+            Dim DistMax, DistMin As Double
 
-            Av = Av / Asse
+            Av = Av / nSamples
 
-            Sup = Abs(min - Av)
-            Inf = Abs(Max2 - Av)
-            ' Input is the largest distance of any sample from the mean. The next loop divides by
+            DistMin = Abs(min - Av)
+            DistMax = Abs(Max2 - Av)
+            ' MaxDistance is the largest distance of any sample from the mean. The next loop divides by
             ' it so that this sample ends one unit from the mean.
-            If Sup > Inf Then Input = Sup Else Input = Inf
+            If DistMin > DistMax Then MaxDistance = DistMin Else MaxDistance = DistMax
             ' A silent or constant segment has no distance to scale by and is left as it is.
-            If Input = 0 Then Input = 1
+            If MaxDistance = 0 Then MaxDistance = 1
 
 
-            For x = AUDIODB.GetLowerBound(0) To AUDIODB.GetUpperBound(0)
-                Tempo = (AUDIODB(x) - Av) / Input + Av
-                AUDIODB(x) = Tempo
+            For x = AudioScaled.GetLowerBound(0) To AudioScaled.GetUpperBound(0)
+                Temp = (AudioScaled(x) - Av) / MaxDistance + Av
+                AudioScaled(x) = Temp
             Next
 
-            For x = AUDIODB.GetLowerBound(0) To AUDIODB.GetUpperBound(0)
-                Tempo = Atan(Abs(AUDIODB(x)))
+            For x = AudioScaled.GetLowerBound(0) To AudioScaled.GetUpperBound(0)
+                Temp = Atan(Abs(AudioScaled(x)))
 
                 ' Soft curve: 4 / PI * Atan(1) = 1, so full scale stays at 1 and smaller values
                 ' are raised by the power 5 / 6. A zero sample gets a tiny value instead, because
                 ' the sign term would divide 0 by 0.
-                If AUDIODB(x) = 0 Then PedestalVal = 0.0000000000000000001 Else PedestalVal = AUDIODB(x) / Abs(AUDIODB(x)) * (4 / PI * Tempo) ^ (Att / DefaultPower)
-                AUDIODB(x) = PedestalVal
+                If AudioScaled(x) = 0 Then Sample = 0.0000000000000000001 Else Sample = AudioScaled(x) / Abs(AudioScaled(x)) * (4 / PI * Temp) ^ (Att / DefaultPower)
+                AudioScaled(x) = Sample
             Next
             Dim Interval As Integer
 
             Interval = 0
-            Tempo = 0
-            ' RMS over windows of 220 samples that start 20 samples apart. TEMPOArr keeps the
+            Temp = 0
+            ' RMS over windows of 220 samples that start 20 samples apart. MaxRMS keeps the
             ' largest; the last window is cut at the end of the array.
             Do
-                LimiterNOrM = False
+                LastWindow = False
                 LowerLoop = Interval
                 UpperLoop = LowerLoop + 220 - 1
                 If UpperLoop >= Audio.GetUpperBound(0) Then
                     UpperLoop = Audio.GetUpperBound(0)
-                    LimiterNOrM = True
+                    LastWindow = True
                 End If
                 For x = LowerLoop To UpperLoop
-                    Tempo += (AUDIODB(x) - Av) ^ 2
+                    Temp += (AudioScaled(x) - Av) ^ 2
                 Next
 
-                nSumAll = Sqrt(Tempo / (UpperLoop - LowerLoop + 1))
+                RMS = Sqrt(Temp / (UpperLoop - LowerLoop + 1))
 
-                If nSumAll > TEMPOArr Then TEMPOArr = nSumAll
+                If RMS > MaxRMS Then MaxRMS = RMS
 
-                Tempo = 0
+                Temp = 0
                 Interval += 20
-            Loop Until LimiterNOrM
+            Loop Until LastWindow
 
             For x = Audio.GetLowerBound(0) To Audio.GetUpperBound(0)
                 ' Only loud clips are changed: when the loudest window is at least 0.4, everything
                 ' is scaled so that window's RMS becomes 0.4.
-                If TEMPOArr < defaultPEAKVALUE Then
+                If MaxRMS < defaultPEAKVALUE Then
 
                 Else
-                    AUDIODB(x) = (AUDIODB(x) - Av) / TEMPOArr * defaultPEAKVALUE + Av
+                    AudioScaled(x) = (AudioScaled(x) - Av) / MaxRMS * defaultPEAKVALUE + Av
                 End If
 
-                PedestalVal = CInt(AUDIODB(x) * 32768)
+                Sample = CInt(AudioScaled(x) * 32768)
                 ' Clamped to plus or minus Short.MaxValue, so -32768 is never written back.
-                If CInt(PedestalVal) > Short.MaxValue Then
+                If CInt(Sample) > Short.MaxValue Then
                     Audio(x) = Short.MaxValue
-                ElseIf CInt(PedestalVal) < -Short.MaxValue Then
+                ElseIf CInt(Sample) < -Short.MaxValue Then
                     Audio(x) = -Short.MaxValue
                 Else
-                    Audio(x) = CInt(PedestalVal)
+                    Audio(x) = CInt(Sample)
                 End If
             Next
             Buffer.BlockCopy(Audio, 0, B, 0, B.Length)

@@ -17,7 +17,7 @@ Partial Friend Class frmWizard
     End Function
 
     ''' <summary>Clears the page editor before a project's root page is built.</summary>
-    Private Sub PreloaaAPP()
+    Private Sub PreloadAPP()
         glCurPag = "0"
         glItemSelect = -1
         shpSel.Visible = False

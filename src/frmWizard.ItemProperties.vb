@@ -15,7 +15,7 @@ Partial Friend Class frmWizard
 	Inherits System.Windows.Forms.Form
 
 
-    Sub LoadPropItem(ByRef I As Item, ByRef PRPIN As GridControl, Optional ByRef ReadOnly_Renamed As Boolean = False)
+    Sub LoadPropItem(ByRef I As Item, ByRef PRPIN As GridControl, Optional ByRef bReadOnly As Boolean = False)
         Dim k As Long
         Dim Idx As Integer
         Dim X As Long
@@ -317,13 +317,13 @@ Partial Friend Class frmWizard
 
                 ' In read-only mode the add and delete buttons stay hidden; otherwise this item
                 ' type shows the source, amplifier and delete buttons.
-                If ReadOnly_Renamed = True Then
+                If bReadOnly = True Then
                     cmdAddsorgente.Visible = False
                 Else
                     cmdAddsorgente.Visible = True
                 End If
 
-                If ReadOnly_Renamed = True Then
+                If bReadOnly = True Then
                     cmdAddampl.Visible = False
                     cmdDeleteItem.Visible = False
                 Else
@@ -607,7 +607,7 @@ Partial Friend Class frmWizard
             Case 21
                 'Zona Derivata
 
-                If ReadOnly_Renamed = True Then
+                If bReadOnly = True Then
                     cmdAddzonat.Visible = False
                     cmdDeleteItem.Visible = False
                 Else
@@ -721,7 +721,7 @@ Partial Friend Class frmWizard
             Case 50
                 'Zona Derivata Centrale T
 
-                If ReadOnly_Renamed = True Then
+                If bReadOnly = True Then
                     cmdAddCentraleT.Visible = False
                     cmdDeleteItem.Visible = False
                 Else

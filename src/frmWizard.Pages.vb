@@ -20,15 +20,15 @@ Partial Friend Class frmWizard
         On Error Resume Next
         Enabled = False
         Dim sCFG As String
-        Dim TMPCOL As Integer
+        Dim nSlot As Integer
         Dim F As Integer
         Dim K As Integer
         Dim sSkin As String
-        Dim T As String
-        Dim Cc As String
-        Dim Ll As String
-        Dim Tone As String
-        Dim DiaID As String
+        Dim L1 As String
+        Dim L2 As String
+        Dim L3 As String
+        Dim L4 As String
+        Dim L5 As String
         Dim result As Integer
         Dim A As Item
         Dim S As VB6.ListBoxItem
@@ -219,28 +219,28 @@ Partial Friend Class frmWizard
             ' The page's parent chain identifies which data LoadXML loads before the page is
             ' redrawn with the new skin.
             With glMyPRJ.Pagine(glCurPag)
-                T = .ParentL1
-                Cc = .ParentL2
-                Ll = .ParentL3
-                Tone = .ParentL4
-                DiaID = .ParentL5
+                L1 = .ParentL1
+                L2 = .ParentL2
+                L3 = .ParentL3
+                L4 = .ParentL4
+                L5 = .ParentL5
             End With
 
 
-            result = LoadXML(T, Cc, Ll, Tone, DiaID, False, Nothing, False, Nothing, Nothing)
+            result = LoadXML(L1, L2, L3, L4, L5, False, Nothing, False, Nothing, Nothing)
 
             LoadPage(glCurPag, True)
 
 
-            ' TMPCOL counts every slot, including empty ones, so it is the zero-based slot index.
+            ' nSlot counts every slot, including empty ones, so it is the zero-based slot index.
             ' If no slot is present, nothing is selected.
-            TMPCOL = 0
+            nSlot = 0
             For Each A In glMyPRJ.Pagine(glCurPag).Items
                 If A.IsPresent = True Then
-                    SelectItem(TMPCOL)
+                    SelectItem(nSlot)
                     Exit For
                 End If
-                TMPCOL = TMPCOL + 1
+                nSlot = nSlot + 1
             Next A
         End If
 

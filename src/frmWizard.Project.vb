@@ -102,29 +102,10 @@ Partial Friend Class frmWizard
 		Dim b As Integer
         Dim KK As String
 		Dim tmp As Pagina
-        PreloaaAPP()
-        Dim PathDir As String
-        Dim Macro As String
-        Dim PathResource As String
-        Dim PathUnzipped As String
-        Dim PathWireTapped As String
-
-        Dim Toline As Boolean
-        Dim bXML() As Integer
-        Dim bNoCheck As Boolean
-        Dim bTemplate() As String
-        Dim bEnum() As Integer
+        PreloadAPP()
         Dim codeConfig As Integer
 
-        PathDir = ""
-        Macro = ""
-        PathResource = ""
-        PathUnzipped = ""
-        PathWireTapped = ""
-
-        Toline = False
-        bNoCheck = False
-        codeConfig = LoadXML(PathDir, Macro, PathResource, PathUnzipped, PathWireTapped, Toline, bXML, bNoCheck, bTemplate, bEnum)
+        codeConfig = LoadXML("", "", "", "", "", False, Nothing, False, Nothing, Nothing)
         ' LoadXML returns an Integer, so this compares against True, which is -1: only a return of
         ' -1 builds the project, and a return of 1 does not.
         If codeConfig = True Then
@@ -435,29 +416,10 @@ Partial Friend Class frmWizard
 		Dim b As Integer
         Dim KK As String
 		Dim tmp As Pagina
-        PreloaaAPP()
-        Dim PathDir As String
-        Dim Macro As String
-        Dim PathResource As String
-        Dim PathUnzipped As String
-        Dim PathWireTapped As String
-
-        Dim Toline As Boolean
-        Dim bXML() As Integer
-        Dim bNoCheck As Boolean
-        Dim bTemplate() As String
-        Dim bEnum() As Integer
+        PreloadAPP()
         Dim codeConfig As Integer
 
-        PathDir = ""
-        Macro = ""
-        PathResource = ""
-        PathUnzipped = ""
-        PathWireTapped = ""
-
-        Toline = False
-        bNoCheck = False
-        codeConfig = LoadXML(PathDir, Macro, PathResource, PathUnzipped, PathWireTapped, Toline, bXML, bNoCheck, bTemplate, bEnum)
+        codeConfig = LoadXML("", "", "", "", "", False, Nothing, False, Nothing, Nothing)
         If codeConfig = True Then
             If glMyPRJ Is Nothing Then
                 glMyPRJ = New Project
@@ -505,7 +467,7 @@ Partial Friend Class frmWizard
 		
 	End Sub
 
-    Private Sub cmdPack_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRing.Click
+    Private Sub cmdRing_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRing.Click
         SetStep((5), (2))
     End Sub
 

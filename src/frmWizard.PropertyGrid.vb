@@ -32,7 +32,7 @@ Partial Friend Class frmWizard
         Dim strKey As String
         Dim myItem As Item, myProp As BTicino.Core.MyProperty
         Dim lArray As ArrayList
-        Dim nRateIndex As Integer
+        Dim nValid As Integer
 
         strKey = e.Button.Caption
         ' Items on a page are keyed as page number, "§", item index, and this form always works on
@@ -62,8 +62,8 @@ Partial Friend Class frmWizard
                                 rp = myProp.RepositoryItem
                                 rp.Buttons(0).Kind = DevExpress.XtraEditors.Controls.ButtonPredefines.Glyph
                             Else
-                                nRateIndex = ValidateDescri(myProp.Value)
-                                If nRateIndex = True Then
+                                nValid = ValidateDescri(myProp.Value)
+                                If nValid = True Then
                                     myProp.InError = 0
                                 Else
                                     myProp.InError = 1
