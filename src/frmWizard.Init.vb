@@ -87,7 +87,7 @@ Partial Friend Class frmWizard
         '
         SetGraphics()
         '
-        SetStep(0, 0)
+        SetStep(STEP_INTRO, DIR_NONE)
         '
         ' Se esiste la cartella temp dell'utente pulisci la directory temp in AppData
         ' se non esiste la crea 

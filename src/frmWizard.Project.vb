@@ -48,8 +48,8 @@ Partial Friend Class frmWizard
 				frmPrj.LoadPRJData() 
                 SetRight2Left(frmPrj)
                 VB6.ShowForm(frmPrj, 1, Me)
-                ' Acts as a click on navigation button 3.
-                cmdNav_Click(cmdNav.Item(3), New System.EventArgs())
+                ' Acts as a click on Next.
+                cmdNav_Click(cmdNav.Item(BTN_NEXT), New System.EventArgs())
 			Else
 				' An existing project is replaced by an empty one; if there is none, glMyPRJ stays
 				' Nothing.
@@ -159,7 +159,7 @@ Partial Friend Class frmWizard
             ' The wizard moves on only when frmPack has set both a language and a package.
             If glMyPRJ.LANG_ID = "" Or glMyPRJ.PACKAGE_ID = 0 Then
             Else
-                cmdNav_Click(cmdNav.Item(3), New System.EventArgs())
+                cmdNav_Click(cmdNav.Item(BTN_NEXT), New System.EventArgs())
             End If
         End If
 
@@ -236,7 +236,7 @@ Partial Friend Class frmWizard
                                     frmPrj.LoadPRJData()
                                     SetRight2Left(frmPrj)
                                     VB6.ShowForm(frmPrj, 1, Me)
-                                    cmdNav_Click(cmdNav.Item(3), New System.EventArgs())
+                                    cmdNav_Click(cmdNav.Item(BTN_NEXT), New System.EventArgs())
                                     res = True
 
                                 Case 2 ' Download
@@ -271,7 +271,7 @@ Partial Friend Class frmWizard
                                 Exit For
                             End If
                         Next i
-                        cmdNav_Click(cmdNav.Item(3), New System.EventArgs())
+                        cmdNav_Click(cmdNav.Item(BTN_NEXT), New System.EventArgs())
 
                     End If
 
@@ -468,7 +468,7 @@ Partial Friend Class frmWizard
 	End Sub
 
     Private Sub cmdRing_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRing.Click
-        SetStep((5), (2))
+        SetStep(5, DIR_NEXT)
     End Sub
 
     Private Sub cmdSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSave.Click

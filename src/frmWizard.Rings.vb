@@ -573,9 +573,9 @@ Partial Friend Class frmWizard
         cmdSavePrjRing.Enabled = Action
         cmdAddRing.Enabled = Action
         cmdDelRing.Enabled = Action
-        cmdNav.Item(3).Enabled = Action
-        cmdNav.Item(2).Enabled = Action
-        cmdNav.Item(4).Enabled = Action
+        cmdNav.Item(BTN_NEXT).Enabled = Action
+        cmdNav.Item(BTN_BACK).Enabled = Action
+        cmdNav.Item(BTN_FINISH).Enabled = Action
         grdRing.Enabled = Action
         Wait4Play = Not Action
     End Sub

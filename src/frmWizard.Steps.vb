@@ -38,10 +38,10 @@ Partial Friend Class frmWizard
             Exit Sub
         Else
             Select Case mnCurStep
-                Case 0
+                Case STEP_INTRO
                     ' On step 0 no save is offered; bSave stays False.
                     nanswer = vbNo
-                Case 4
+                Case STEP_FINISH
                     If glChangePRJ Then
                         nanswer = MsgBox(LoadResString(153) & vbCr & LoadResString(156) & vbCr & LoadResString(155), MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, LoadResString(10))
                         ' On step 4 a saved configuration is flagged valid (1); from the other
@@ -156,7 +156,7 @@ Partial Friend Class frmWizard
         shpSel.Visible = False
 
         Select Case nStep
-            Case 0 'inizio ultimo in uscita
+            Case STEP_INTRO 'inizio ultimo in uscita
                 Dim coloreAttivo As Integer = &HF5F5F5
                 Dim coloreDisattivo As Integer = &HB7AFA8
                 lblHelpPage.BackColor = fraStep(1).BackColor
@@ -170,13 +170,13 @@ Partial Friend Class frmWizard
                 Command3.BackColor = fraStep(0).BackColor
                 cmdSavePRJ.BackColor = fraStep(0).BackColor
                 cmdRing.BackColor = fraStep(0).BackColor
-                cmdNav(2).BackColor = fraStep(0).BackColor
-                cmdNav(3).BackColor = fraStep(0).BackColor
-                cmdNav(1).BackColor = fraStep(0).BackColor
-                cmdNav(4).BackColor = fraStep(0).BackColor
+                cmdNav(BTN_BACK).BackColor = fraStep(0).BackColor
+                cmdNav(BTN_NEXT).BackColor = fraStep(0).BackColor
+                cmdNav(BTN_CANCEL).BackColor = fraStep(0).BackColor
+                cmdNav(BTN_FINISH).BackColor = fraStep(0).BackColor
                 TableLayoutPanel2.BackColor = ColorTranslator.FromOle(coloreDisattivo)
                 picNav.BackColor = TableLayoutPanel2.BackColor
-                If nDirection = 1 Then 'Back 
+                If nDirection = DIR_BACK Then 'Back 
                     ' Going back from step 0 unmarks the current page. On the root page "0" every
                     ' page is unmarked and no page label is shown.
                     glMyPRJ.Pagine.Item(glCurPag).Configurated = False
@@ -195,7 +195,7 @@ Partial Friend Class frmWizard
                                 ' step 0.
                                 nFlag = LoadXML(.ParentL1(), .ParentL2(), .ParentL3(), .ParentL4(), .ParentL5(), False, Nothing, False, Nothing, Nothing)
                                 LoadPage(glCurPag, False)
-                                nStep = 1
+                                nStep = STEP_1
                             End With
                         Else
                             bNoPrj = True
@@ -208,15 +208,15 @@ Partial Friend Class frmWizard
                     NewPrj()
                     bNoPrj = True
                 End If
-            Case 1
-                If nDirection = 2 Then 'prossimo 
+            Case STEP_1
+                If nDirection = DIR_NEXT Then 'prossimo 
                     Call LoadStep1()
-                ElseIf nDirection = 1 Then
+                ElseIf nDirection = DIR_BACK Then
                     LoadPage(glCurPag, False)
                 End If
 
-            Case 2
-                If nDirection = 2 Then 'prossimo 
+            Case STEP_2
+                If nDirection = DIR_NEXT Then 'prossimo 
                     glMyPRJ.Pagine.Item(glCurPag).Configurated = True
                     strOldPage = GetNextPage(glCurPag)
                     If strOldPage <> "" Then
@@ -229,7 +229,7 @@ Partial Friend Class frmWizard
                         With (glMyPRJ.Pagine.Item(glCurPag))
                             nFlag = LoadXML(.ParentL1(), .ParentL2(), .ParentL3(), .ParentL4(), .ParentL5(), False, Nothing, False, Nothing, Nothing)
                             LoadPage(glCurPag, False)
-                            nStep = 1
+                            nStep = STEP_1
                         End With
                         glMyPRJ.Pagine.Item(glCurPag).Configurated = False
                     Else
@@ -240,20 +240,20 @@ Partial Friend Class frmWizard
                         If nFlag = -1 Then
                             Exit Select
                         End If
-                        nStep = 3
+                        nStep = STEP_3
                         Call LoadConfSys()
                     End If
-                ElseIf nDirection = 1 Then
-                    nStep = 1
+                ElseIf nDirection = DIR_BACK Then
+                    nStep = STEP_1
                     LoadPage(glCurPag, False)
 
                 End If
 
-            Case 3
+            Case STEP_3
                 mbFinishOK = False
                 glSimula = False
                 Call LoadConfSys()
-            Case 4
+            Case STEP_FINISH
                 glSimula = True
                 mbFinishOK = True
                 ' Selects the port whose ItemData matches glComPort. If none matches, the current
@@ -271,28 +271,28 @@ Partial Friend Class frmWizard
         End Select
         ' Only the frame of the target step stays enabled. The others are moved 15000 twips off to
         ' the left rather than hidden; the loop assumes frames 0 to 6.
-        fraStep(CShort(mnCurStep)).Enabled = False
+        fraStep(mnCurStep).Enabled = False
         Call SetCaption(nStep)
-        fraStep(CInt(nStep)).Left = 0
+        fraStep(nStep).Left = 0
         For nCnt = 0 To 6
             If nCnt <> nStep Then
-                fraStep(CShort(nCnt)).Left = VB6.TwipsToPixelsX(-15000)
+                fraStep(nCnt).Left = VB6.TwipsToPixelsX(-15000)
             End If
         Next
-        fraStep(CInt(nStep)).Enabled = True
+        fraStep(nStep).Enabled = True
         Command3.Visible = False
         Call SetNavBtns(nStep)
 
 
         Select Case nStep
-            Case 0 ' INIZIO
+            Case STEP_INTRO ' INIZIO
                 lblDescriStep.Text = "TiAxoluteNighterAndWhiceStation"
                 Line7.Visible = False
                 pctDisplay.Visible = False
-                cmdNav(1).Visible = True
+                cmdNav(BTN_CANCEL).Visible = True
                 cmdSavePRJ.Visible = True
 
-            Case 1 ' step 0
+            Case STEP_1
 
                 'Appena parte la sequenza degli step di configurazione
                 nPrjType = getTypeItemFromPage(glCurPag)
@@ -325,19 +325,19 @@ Partial Friend Class frmWizard
 
                 lblPag.Visible = True
 
-            Case 2 ' step 1
+            Case STEP_2
                 lblDescriStep.Text = LoadResString(84)
                 Line7.Visible = True
                 pctDisplay.Visible = False
                 lblPag.Visible = False
 
-            Case 3 ' step 2
+            Case STEP_3
                 lblDescriStep.Text = LoadResString(85)
                 Line7.Visible = True
                 pctDisplay.Visible = False
                 lblPag.Visible = False
 
-            Case 4
+            Case STEP_FINISH
                 lblDescriStep.Text = LoadResString(86)
                 Line7.Visible = True
                 ' Centres pctDisplay horizontally between the right edge of cmdBack and the right
@@ -356,22 +356,22 @@ Partial Friend Class frmWizard
                 Line7.Visible = True
                 pctDisplay.Visible = False
                 lblPag.Visible = False
-                cmdNav(1).Visible = False
+                cmdNav(BTN_CANCEL).Visible = False
                 cmdSavePRJ.Visible = False
                 ' Ring data is initialised only when arriving with Next, so coming Back from step
                 ' 6 keeps the edits.
-                If nDirection = 2 Then 'prossimo
+                If nDirection = DIR_NEXT Then 'prossimo
                     Call InitPrjRing()
                     Call LoadPropRings()
                 End If
-                cmdNav(3).Enabled = True
+                cmdNav(BTN_NEXT).Enabled = True
             Case 6
                 lblDescriStep.Text = My.Resources.ITEM_10001
                 Line7.Visible = True
                 pctDisplay.Visible = False
                 lblPag.Visible = False
-                ' cmdNav(3) is disabled on step 6, the highest step, and re-enabled on step 5.
-                cmdNav(3).Enabled = False
+                ' Next is disabled on step 6, the highest step, and re-enabled on step 5.
+                cmdNav(BTN_NEXT).Enabled = False
                 Call LoadPropRingsTot()
             Case Else
                 lblDescriStep.Text = ""

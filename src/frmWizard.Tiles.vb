@@ -279,7 +279,7 @@ Partial Friend Class frmWizard
                             Me.ToolTip1.SetToolTip(lblItem.Item(i), ItemDescri)
 
                             ' Multi-item entries do not set ItemPresent, so a page holding only
-                            ' those still marks nav button 3 "FALSE".
+                            ' those still marks the Next button "FALSE".
                             If nextitem.ItemType <> TiNighterWhiceLibrary.enuItemType.AI_MULTIPLI_CPL Then
                                 ItemPresent = True
                             End If
@@ -341,12 +341,12 @@ Partial Friend Class frmWizard
             If firstItemSelId <> -1 Then Call SelectItem(firstItemSelId)
         End If
 
-        ' Nav button 3 gets an empty Tag only when at least one validated, non-multi item is on
+        ' The Next button gets an empty Tag only when at least one validated, non-multi item is on
         ' the page. SetNavBtns runs after the Tag is set.
         If ItemPresent = True Then
-            Me.cmdNav.Item(3).Tag = ""
+            Me.cmdNav.Item(BTN_NEXT).Tag = ""
         Else
-            Me.cmdNav.Item(3).Tag = "FALSE"
+            Me.cmdNav.Item(BTN_NEXT).Tag = "FALSE"
         End If
 
         SetNavBtns(mnCurStep)
@@ -476,11 +476,10 @@ Partial Friend Class frmWizard
     Private Function ACTDOWN() As Boolean
 
         Dim resp As Integer
-        ' MsgBox returns 1 for OK, so sending starts only after OK. Cancel or closing the box does
-        ' nothing.
+        ' Sending starts only after OK. Cancel or closing the box does nothing.
         resp = MsgBox(LoadResString(399) & vbCr & LoadResString(553), MsgBoxStyle.Question + MsgBoxStyle.OkCancel, LoadResString(10))
 
-        If resp = 1 Then
+        If resp = MsgBoxResult.Ok Then
             ' Tag and Timer1 are set before the modal show, because ShowForm with style 1 does not
             ' return until frmWait closes.
             frmWait.Tag = "ACTDOWN"
