@@ -13,8 +13,6 @@ Partial Friend Class frmWizard
     ''' </summary>
     Private Sub InitDialog()
 
-        Dim s As String
-
         mbFinishOK = False
         glColorItem = System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.Blue)
         glForeColorItem = System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.White)
@@ -45,9 +43,6 @@ Partial Friend Class frmWizard
         Dim intRes As Integer
         Dim intComPort As Integer
         Dim I As Integer
-        Dim file As String
-        Dim Folder As String
-        Dim nFiles As Integer
         Dim arr_Filename() As String
         Dim arr_FilenamePRJ() As String
 
@@ -216,7 +211,7 @@ Partial Friend Class frmWizard
 
         Dim INIPath As String
         Dim buffer As String
-        Dim intSize As String
+        Dim intSize As Integer
         Dim ret As Integer
 
         ' The INI file name comes from the assembly name, so renaming the assembly changes which
@@ -227,7 +222,7 @@ Partial Friend Class frmWizard
         ' GetPrivateProfileString returns how many characters it copied into the 255-space buffer.
         ' With an empty default, it returns 0 when the key or file is missing. Only the first ret
         ' characters are kept, so the trailing padding spaces are dropped.
-        ret = GetPrivateProfileString("GENERALE", "COMPORT", "", buffer, CShort(intSize), INIPath)
+        ret = GetPrivateProfileString("GENERALE", "COMPORT", "", buffer, intSize, INIPath)
         If ret = 0 Then
             glComPort = 1
         Else
@@ -241,7 +236,7 @@ Partial Friend Class frmWizard
 
         buffer = Space(255)
         intSize = Len(buffer)
-        ret = GetPrivateProfileString("GENERALE", "MAXRING", "", buffer, CShort(intSize), INIPath)
+        ret = GetPrivateProfileString("GENERALE", "MAXRING", "", buffer, intSize, INIPath)
         If ret = 0 Then
             glMaxRing = 16
         Else

@@ -640,7 +640,7 @@ Partial Friend Class frmWizard
         For Gg = 0 To 5
             TS = PP.KEY & "§" & Gg
             A = PP.Items.Add((TS))
-            A.Key = VB6.Format(TS)
+            A.Key = TS
             A.IsConfigurable = True
         Next 
         ' The new page copies the current page's parent chain, and IDIn goes into the first empty

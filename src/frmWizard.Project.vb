@@ -64,8 +64,7 @@ Partial Friend Class frmWizard
 	
 	Private Sub cmdUPL_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdUPL.Click
 		
-        Dim HTR As Integer
-		HTR = ACTUP
+        ACTUP()
 		
 	End Sub
 	
@@ -122,11 +121,11 @@ Partial Friend Class frmWizard
                 KK = "0§" & CStr(b)
                 'Now create the items for the page
                 tmpItem = tmp.Items.Add(KK)
-                tmpItem.Key = VB6.Format(KK, "")
+                tmpItem.Key = KK
 
                 If b = 5 Then
-                    tmpItem.ItemID = "44"
-                    tmpItem.ItemType = "4"
+                    tmpItem.ItemID = 44
+                    tmpItem.ItemType = 4
                     tmpItem.IsPresent = True
                     tmpItem.Descri = LoadResString(3044) 'Setup
                     tmpItem.IsConfigurable = False
@@ -291,14 +290,10 @@ Partial Friend Class frmWizard
 
         Dim x As Integer
 
-        Dim d_TMP3 As String
-
         Dim CODECFG As Integer
 
-        Dim OFD As Object
         Dim ZipC As CDUnZipNET.CDUnZipNET
 
-        OFD = Me
 
 
         ZipC = New CDUnZipNET.CDUnZipNET
@@ -317,15 +312,11 @@ Partial Friend Class frmWizard
         If ZipC.ErrorCode = CDUnZipNET.UNZIPRESPONSE.DUZEOK Then
 
             Dim myfiles() As String
-            Dim myfileInfo As System.IO.FileInfo
             myfiles = System.IO.Directory.GetFiles(glPathCOMMON_APPDATA & "\tempprj")
             ' Only tvideocfg.ini is processed and the loop ends at the first match; if no such
             ' file exists, the result stays False and ERROUT is left unchanged.
             For x = LBound(myfiles) To UBound(myfiles)
-                myfileInfo = New System.IO.FileInfo(myfiles(x))
-                d_TMP3 = myfileInfo.Extension.ToString
-
-                If UCase(New System.IO.FileInfo(myfiles(x)).Name.ToString) = UCase("tvideocfg.ini") Then
+                If UCase(New System.IO.FileInfo(myfiles(x)).Name) = UCase("tvideocfg.ini") Then
 
                     ' A ReadConfig result of 2 asks the user to confirm, 0 fails, and any other
                     ' value succeeds.
@@ -443,10 +434,10 @@ Partial Friend Class frmWizard
                 If tmpItem Is Nothing Then
                     tmpItem = tmp.Items.Add(KK)
                 End If
-                tmpItem.Key = VB6.Format(KK, "")
+                tmpItem.Key = KK
                 If b = 5 Then
-                    tmpItem.ItemID = "44"
-                    tmpItem.ItemType = "4"
+                    tmpItem.ItemID = 44
+                    tmpItem.ItemType = 4
                     tmpItem.IsPresent = True
                     tmpItem.Descri = LoadResString(3044) 'Setup
                     ' Unlike NewPrj, the Setup item also gets its bitmaps and EnumItem 0.

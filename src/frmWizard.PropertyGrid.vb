@@ -37,7 +37,7 @@ Partial Friend Class frmWizard
         strKey = e.Button.Caption
         ' Items on a page are keyed as page number, "§", item index, and this form always works on
         ' the selected item of the current page.
-        myItem = glMyPRJ.Pagine.Item(glCurPag).Items.Item(CStr(glCurPag) & "§" & CStr(glItemSelect))
+        myItem = glMyPRJ.Pagine.Item(glCurPag).Items.Item(glCurPag & "§" & glItemSelect)
         If Not myItem Is Nothing Then
 
             myProp = myItem.MyProperties.Item(strKey)
@@ -160,7 +160,7 @@ Partial Friend Class frmWizard
                         ' to 4.
                         For nAddress = e.Value + 1 To e.Value + 4
 
-                            glMyPRJ.Pagine.Item(glCurPag).Items.Item(CStr(glCurPag) & "§" & CStr(glItemSelect)).MyProperties.Item(strKeyB & "_ZONE_" & nAddress - e.Value & "_ID").Value = nAddress
+                            glMyPRJ.Pagine.Item(glCurPag).Items.Item(glCurPag & "§" & glItemSelect).MyProperties.Item(strKeyB & "_ZONE_" & nAddress - e.Value & "_ID").Value = nAddress
                         Next nAddress
 
                         myCol = Me.gridViewProp.DataSource
@@ -271,7 +271,7 @@ Partial Friend Class frmWizard
         Dim nLoop As Integer
         Dim myItem As Item
         On Error Resume Next
-        myItem = glMyPRJ.Pagine.Item(glCurPag).Items.Item(CStr(glCurPag) & "§" & CStr(glItemSelect))
+        myItem = glMyPRJ.Pagine.Item(glCurPag).Items.Item(glCurPag & "§" & glItemSelect)
         If Not myItem Is Nothing Then
             nCount = 0
 
@@ -343,7 +343,7 @@ Partial Friend Class frmWizard
         MyProp = TryCast(gridViewProp.GetRow(nIndex), MyProperty)
         If Not MyProp Is Nothing Then
 
-            myItem = glMyPRJ.Pagine.Item(glCurPag).Items.Item(CStr(glCurPag) & "§" & CStr(glItemSelect))
+            myItem = glMyPRJ.Pagine.Item(glCurPag).Items.Item(glCurPag & "§" & glItemSelect)
             If Not myItem Is Nothing Then
                 strKeyPar = MyProp.KEY
                 ' InStr = 1 means the key starts with the prefix. The entry number is the second
@@ -414,7 +414,7 @@ Partial Friend Class frmWizard
         Dim nLoop As Integer
         Dim myItem As Item
         On Error Resume Next
-        myItem = glMyPRJ.Pagine.Item(glCurPag).Items.Item(CStr(glCurPag) & "§" & CStr(glItemSelect))
+        myItem = glMyPRJ.Pagine.Item(glCurPag).Items.Item(glCurPag & "§" & glItemSelect)
         If Not myItem Is Nothing Then
             nCount = 0
 

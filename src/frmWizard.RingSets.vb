@@ -238,7 +238,7 @@ Partial Friend Class frmWizard
             _myTestManager.TextID = glTextID
             ' The converter works in the shared tmpRingsPrj folder, not in the per-run subfolder.
             _myTestManager.TempPath = glPathCOMMON_APPDATA & "\tmpRingsPrj"
-            _myTestManager.InitialLang = My.Application.UICulture.Name.ToString()
+            _myTestManager.InitialLang = My.Application.UICulture.Name
 
             Dim xmlparameter As String = MakeXML2Send()
             _myTestManager.SetXmlData(xmlparameter)

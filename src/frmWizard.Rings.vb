@@ -268,7 +268,7 @@ Partial Friend Class frmWizard
 
     Private Sub cmdAddRing_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddRing.Click
         Dim myNewRing As Ring
-        Dim newValue, CLSIDProp As String
+        Dim CLSIDProp As String
         Dim newNum As Integer
 
         On Error Resume Next
@@ -461,7 +461,6 @@ Partial Friend Class frmWizard
         Dim myRowHandle As Integer
         Dim myRing As Ring
         Dim myFileSel As String
-        Dim myRes As Boolean
 
         Select Case e.Button.Tag
             Case "COLBROWSE"
@@ -472,7 +471,7 @@ Partial Friend Class frmWizard
                     myRing = TryCast(grdViewRing.GetRow(myRowHandle), Ring)
                     If Not (myRing Is Nothing) Then
                         myFileSel = ""
-                        myRes = ACTION_SOUNDCONVERTER(myFileSel)
+                        ACTION_SOUNDCONVERTER(myFileSel)
                         ' A file is imported only if the converter returned a path to an
                         ' existing file; otherwise the ring is left unchanged.
                         If File.Exists(myFileSel) Then

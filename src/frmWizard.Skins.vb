@@ -37,13 +37,10 @@ Partial Friend Class frmWizard
         ToolcmbSkin.Items.Clear()
         cmbBinFile.Items.Clear()
 
-        ' CInt(True) is -1 and CInt(False) is 0, so -1 means the folder exists.
-        nCount = CInt(Directory.Exists(glPathCOMMON_APPDATA & "\skin"))
-        If nCount = -1 Then
+        If Directory.Exists(glPathCOMMON_APPDATA & "\skin") Then
             arr = Directory.GetDirectories(glPathCOMMON_APPDATA & "\skin")
             For nloop = LBound(arr) To UBound(arr)
-                nCount = CInt(File.Exists(arr(nloop) & "\info.txt"))
-                If nCount = -1 Then
+                If File.Exists(arr(nloop) & "\info.txt") Then
                     ' GetPrivateProfileString fills this 255-character buffer and returns how many
                     ' characters it copied. For a value "Blue" it returns 4, and Left trims the
                     ' padding off.
@@ -78,7 +75,7 @@ Partial Friend Class frmWizard
                         ' the extension is upper-cased.
                         For i = LBound(files) To UBound(files)
                             Dim thisFileInfo As New FileInfo(files(i))
-                            extFile = thisFileInfo.Extension.ToString
+                            extFile = thisFileInfo.Extension
 
                             If UCase(extFile) = ".GIF" Then
                                 NumFile = NumFile + 1
@@ -87,14 +84,13 @@ Partial Friend Class frmWizard
 
                         ' A bin file that is named in info.txt but missing from the folder is
                         ' cleared here, which keeps the skin out of both lists below.
-                        nCount = CInt(File.Exists(arr(nloop) & "\" & AppBinFile))
-                        If nCount = 0 Then
+                        If Not File.Exists(arr(nloop) & "\" & AppBinFile) Then
                             AppBinFile = ""
                         End If
 
                         ' A skin is listed only if it has at least filenum GIF images, the name of its
                         ' folder, an ID below 100 and an existing bin file.
-                        If NumFile >= AppNumFile And UCase(AppSkinName) = UCase(New FileInfo(arr(nloop)).Name.ToString) And AppSkinID < 100 And AppBinFile <> "" Then
+                        If NumFile >= AppNumFile And UCase(AppSkinName) = UCase(New FileInfo(arr(nloop)).Name) And AppSkinID < 100 And AppBinFile <> "" Then
                             InsertGoodRecord = ToolcmbSkin.Items.Add(New Microsoft.VisualBasic.Compatibility.VB6.ListBoxItem(AppSkinName, AppSkinID))
                             ' If no listed skin matches glIdSkin, nothing is selected, because the
                             ' list was cleared at the start.

@@ -376,7 +376,6 @@ Partial Friend Class frmWizard
 
         ' FromOle reads this value as blue, green, red bytes, not red, green, blue.
         Shape1.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFFC0)
-        Dim i As Integer
 
         Dim wt As Single, wtd2 As Single
         ' wt is the horizontal gap: the display width minus three tile widths, split into four
