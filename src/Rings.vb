@@ -75,8 +75,8 @@ Public Class Rings
     Public Function ValidatePrj(ByRef ERROUT As String) As Boolean
         ' A Number above glMaxRing, or a RingEvent above 7, throws an index error here. It is
         ' caught below and reported as a failure.
-        Dim Tl(glMaxRing) As Boolean
-        Dim Te(7) As Boolean
+        Dim NumberUsed(glMaxRing) As Boolean
+        Dim EventUsed(7) As Boolean
         Dim R As Ring
         Dim ret As Boolean
         Dim ex As Exception
@@ -85,17 +85,17 @@ Public Class Rings
             For Each R In mCol
                 ' Numbers of zero or less, and negative events, are not checked for duplicates.
                 If R.Number > 0 Then
-                    If Tl(R.Number) Then
+                    If NumberUsed(R.Number) Then
                         Err.Raise(10001, , My.Resources.ITEM_10021)
                     Else
-                        Tl(R.Number) = True
+                        NumberUsed(R.Number) = True
                     End If
                 End If
                 If R.RingEvent >= 0 Then
-                    If Te(R.RingEvent) Then
+                    If EventUsed(R.RingEvent) Then
                         Err.Raise(10001, , My.Resources.ITEM_10022)
                     Else
-                        Te(R.RingEvent) = True
+                        EventUsed(R.RingEvent) = True
                     End If
                 End If
                 If R.FileName = "" Then

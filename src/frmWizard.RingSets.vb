@@ -24,13 +24,13 @@ Partial Friend Class frmWizard
     Private Sub cmdOpenPrjRing_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOpenPrjRing.Click
         ' Offers to save unsaved rings. tmpRingsPrj is emptied only once a file is chosen, so
         ' cancelling keeps the current rings' files.
-        ACTdNewPrjRing(False)
+        ACTNewPrjRing(False)
         ACTOpenPrjRings()
         LoadPropRings()
     End Sub
 
     Private Sub cmdNewPrjRing_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNewPrjRing.Click
-        ACTdNewPrjRing()
+        ACTNewPrjRing()
         ' The old project has already been offered for saving, so it can be replaced by an empty
         ' one.
         glMyRings = New Rings
@@ -111,7 +111,7 @@ Partial Friend Class frmWizard
             End If
         End With
     End Sub
-    Private Sub ACTdNewPrjRing(Optional ByVal EmptyFolder As Boolean = True)
+    Private Sub ACTNewPrjRing(Optional ByVal EmptyFolder As Boolean = True)
         Dim resp As Integer
         Dim i As Integer
         Dim files() As String
@@ -120,10 +120,7 @@ Partial Friend Class frmWizard
             resp = MsgBox(My.Resources.ITEM_10020, MsgBoxStyle.Question + MsgBoxStyle.YesNo, LoadResString(10))
             If resp = MsgBoxResult.Yes Then ACTSavePrjRings()
         End If
-        ' Converting True to Int32 gives -1, and the comparison with True on the next line matches
-        ' only -1.
-        resp = CType(Directory.Exists(glPathCOMMON_APPDATA & "\tmpRingsPrj"), Int32)
-        If resp = True And EmptyFolder Then
+        If Directory.Exists(glPathCOMMON_APPDATA & "\tmpRingsPrj") And EmptyFolder Then
             files = Directory.GetFiles(glPathCOMMON_APPDATA & "\tmpRingsPrj")
             For i = LBound(files) To UBound(files)
                 File.Delete(files(i))
@@ -233,25 +230,25 @@ Partial Friend Class frmWizard
     Private Function ACTION_SOUNDCONVERTER(ByRef FileOut As String) As Boolean
         Try
             CreateThemeParser()
-            _myTestManager = New Conversion()
-            _myTestManager.LogLevel = 0
-            _myTestManager.TextID = glTextID
+            _soundConverter = New Conversion()
+            _soundConverter.LogLevel = 0
+            _soundConverter.TextID = glTextID
             ' The converter works in the shared tmpRingsPrj folder, not in the per-run subfolder.
-            _myTestManager.TempPath = glPathCOMMON_APPDATA & "\tmpRingsPrj"
-            _myTestManager.InitialLang = My.Application.UICulture.Name
+            _soundConverter.TempPath = glPathCOMMON_APPDATA & "\tmpRingsPrj"
+            _soundConverter.InitialLang = My.Application.UICulture.Name
 
             Dim xmlparameter As String = MakeXML2Send()
-            _myTestManager.SetXmlData(xmlparameter)
+            _soundConverter.SetXmlData(xmlparameter)
 
-            _myTestManager.Show()
-            Dim risp As BTicino.GUI.Plugins.Common.Response = _myTestManager.GetResponse()
+            _soundConverter.Show()
+            Dim risp As BTicino.GUI.Plugins.Common.Response = _soundConverter.GetResponse()
             If risp = BTicino.GUI.Plugins.Common.Response.Ok Then
-                If Not _myTestManager Is Nothing Then
-                    Dim valori As System.Collections.ArrayList = _myTestManager.GetValues()
+                If Not _soundConverter Is Nothing Then
+                    Dim valori As System.Collections.ArrayList = _soundConverter.GetValues()
                     If valori.Count > 0 Then
                         ' If several values come back, FileOut keeps only the last one.
                         For Each valore As String In valori
-                            FileOut = valore.ToString
+                            FileOut = valore
                         Next
                     End If
                 End If

@@ -52,7 +52,7 @@ Partial Friend Class frmWizard
                         bSave = False
                     End If
                 Case 5, 6
-                    Call ACTdNewPrjRing()
+                    Call ACTNewPrjRing()
                     bSave = False
                 Case Else
                     nanswer = MsgBox(LoadResString(153) & vbCr & LoadResString(154) & vbCr & LoadResString(155), MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, LoadResString(10))

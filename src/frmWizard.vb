@@ -99,6 +99,6 @@ Partial Friend Class frmWizard
     ''' <summary>
     ''' The same holds here: the field is Nothing until assigned.
     ''' </summary>
-    Private _myTestManager As Bticino.SoundConverter.Conversion
+    Private _soundConverter As Bticino.SoundConverter.Conversion
     #End Region
 End Class
