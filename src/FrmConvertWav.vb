@@ -89,13 +89,13 @@ Friend Class FrmConvertWav
         Else
             ' On failure Play and Browse stay usable but Save and CD are disabled, since no new
             ' segment exists.
-            BnStop.Enabled = 0
+            BnStop.Enabled = False
             cmdExit.Enabled = True
             BnPlay.Enabled = True
-            cmdCD.Enabled = 0
-            cmdSave.Enabled = 0
-            cmdBrowse.Enabled = 1
-            TrackBarControl1.Enabled = 1
+            cmdCD.Enabled = False
+            cmdSave.Enabled = False
+            cmdBrowse.Enabled = True
+            TrackBarControl1.Enabled = True
 
         End If
     End Sub
@@ -108,7 +108,7 @@ Friend Class FrmConvertWav
 
             MsgBox(exc.Message, MsgBoxStyle.Critical, LoadResString(10))
         End Try
-        BnStop.Enabled = 0
+        BnStop.Enabled = False
         BnPlay.Enabled() = Not BnStop.Enabled
         cmdCD.Enabled = Not BnStop.Enabled
         cmdSave.Enabled = Not BnStop.Enabled
@@ -150,10 +150,10 @@ Friend Class FrmConvertWav
 
             cmdBrowse.Refresh()
 
-            BnPlay.Enabled = 0
-            cmdSave.Enabled = 0
-            cmdCD.Enabled = 0
-            cmdExit.Enabled = 0
+            BnPlay.Enabled = False
+            cmdSave.Enabled = False
+            cmdCD.Enabled = False
+            cmdExit.Enabled = False
 
             If ConvertIT(OpenFileDialog1.FileName) Then
 
@@ -227,18 +227,18 @@ Friend Class FrmConvertWav
         ' the current start second.
         Dim SegmentMade As Boolean = MakeWaveSegment(lcFileTest, TrackBarControl1.Value, lcSegFILE)
         If SegmentMade Then
-            BnPlay.Enabled = 1
-            BnStop.Enabled = 0
-            cmdExit.Enabled = 1
-            cmdCD.Enabled = 1
-            cmdSave.Enabled = 1
+            BnPlay.Enabled = True
+            BnStop.Enabled = False
+            cmdExit.Enabled = True
+            cmdCD.Enabled = True
+            cmdSave.Enabled = True
 
         Else
-            BnStop.Enabled = 0
-            cmdExit.Enabled = 1
-            BnPlay.Enabled = 1
-            cmdCD.Enabled = 0
-            cmdSave.Enabled = 0
+            BnStop.Enabled = False
+            cmdExit.Enabled = True
+            BnPlay.Enabled = True
+            cmdCD.Enabled = False
+            cmdSave.Enabled = False
         End If
 
 
@@ -293,7 +293,7 @@ Friend Class FrmConvertWav
 
             WaveExCtrl1.ConvertFile(FileName, lcFileTest)
 
-            ProgressBar1.Visible = 0
+            ProgressBar1.Visible = False
             ProgressBar1.Value = 0
 
             ' The file is opened for playback only to read PlayTotalSamples. It is paused and
@@ -313,7 +313,7 @@ Friend Class FrmConvertWav
             ConvertIT = True
 
         Catch exc As Exception
-            ProgressBar1.Visible = 0
+            ProgressBar1.Visible = False
             ProgressBar1.Value = 0
             lblPlay.Text = "0.00" & "/" & "0.00"
 

@@ -16,10 +16,6 @@ Imports DevExpress.XtraGrid.Views.Card
 Imports TiNighterWhiceStation
 Imports DevExpress.XtraGrid.Views.Grid.ViewInfo
 
-#Region "GridView1"
-
-#End Region
-
 Partial Friend Class frmWizard
     Inherits System.Windows.Forms.Form
 

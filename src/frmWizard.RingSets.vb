@@ -14,9 +14,6 @@ Imports Bticino.SoundConverter
 Partial Friend Class frmWizard
 	Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-	
-#End Region
 
     Private Sub cmdSavePrjRing_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSavePrjRing.Click
         ACTSavePrjRings()
