@@ -179,6 +179,10 @@ Partial Friend Class frmWizard
         SelectItem(pctItem.GetIndex(sender))
     End Sub
 
+    Private Sub lblItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblItem.Click
+        SelectItem(lblItem.GetIndex(sender))
+    End Sub
+
     ''' <summary>Whether the project can be sent: every page configured and every present item valid.</summary>
     Public Function ValidatePRJ(ByVal bShowMessages As Boolean) As Boolean
         For Each p As Pagina In glMyPRJ.Pagine

@@ -19,6 +19,10 @@ Public Class EditorTests
             Assert.Equal("Services switch", f.lblDisplay.Text)
             Assert.InRange(f.lblItem(0).Left, 0, f.pctItem(0).Width - f.lblItem(0).Width)
             Assert.True(f.cmdNav(3).Enabled)
+            Place(f, 1, 20)
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.lblItem(0), New Object() {EventArgs.Empty})
+            Assert.Equal(0, glItemSelect)
+            Assert.Equal("Services switch", f.lblDisplay.Text)
         Finally
             f.Dispose()
         End Try
